@@ -25,7 +25,6 @@ Public Class EspecSH241
 
     Private startTimeofStabilityCheck As Long
 
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
 
     Private _measuretemp As Double  ''測定温度
 

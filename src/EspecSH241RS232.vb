@@ -49,7 +49,6 @@ Public Class EspecSH241RS232
     ''' <summary>
     ''' Millisecond tick counter, used only to time the stability period.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" Alias "timeGetTime" () As Long
 
 #End Region
 

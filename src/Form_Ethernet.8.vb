@@ -94,8 +94,6 @@ Partial Public Class Form_Ethernet
 
     End Sub
 
-    Private Declare Function QueryPerformanceCounter Lib "kernel32.dll" (ByRef lpPerformanceCount As Long) As Boolean
-    Private Declare Function QueryPerformanceFrequency Lib "kernel32.dll" (ByRef lpFrequency As Long) As Boolean
 
     Structure SensorData
         Public dataFx As Double
@@ -113,15 +111,6 @@ Partial Public Class Form_Ethernet
         Public dataMx As Integer
         Public dataMy As Integer
         Public dataMz As Integer
-    End Structure
-
-    Structure bgwParam
-        Public interval As UInteger
-        Public limit As UInteger
-        Public count As UInteger
-        Public judge As Boolean
-        Public message As String
-        Public data As String
     End Structure
 
     ''' <summary>

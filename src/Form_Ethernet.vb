@@ -86,23 +86,15 @@ Partial Public Class Form_Ethernet
     Private timerFrequency As Long
     Private drawNowTimerCount As Long
 
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
-    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
 
     ''' <summary>
     ''' QueryPerformanceCounter writes the current tick count into the ByRef argument and returns
     ''' True on success. A 64-bit Long matches the counter's LARGE_INTEGER size.
     ''' </summary>
-    <DllImport("kernel32.dll", EntryPoint:="QueryPerformanceCounter")>
-    Private Shared Function QueryPerformanceCounter(ByRef lpPerformanceCount As Long) As Boolean
-    End Function
 
     ''' <summary>
     ''' QueryPerformanceFrequency gives the number of counter ticks per second. This value is fixed
     ''' at system start, so reading it once is enough.
     ''' </summary>
-    <DllImport("kernel32.dll", EntryPoint:="QueryPerformanceFrequency")>
-    Private Shared Function QueryPerformanceFrequency(ByRef lpFrequency As Long) As Boolean
-    End Function
 
 End Class

@@ -5,7 +5,6 @@ Imports NationalInstruments.NI4882
 ''' </summary>
 Public Class Gpib
     Inherits Communication
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
 
     Private Li As New LangInt
     Private GpibConst As New GpibConstants

@@ -71,13 +71,7 @@ Public Class LoggerForm
 
 #Region "Import Dll"
 
-    <DllImport("kernel32.dll")>
-    Private Shared Function QueryPerformanceCounter(ByRef lpPerformanceCount As Int64) As Boolean
-    End Function
 
-    <DllImport("kernel32.dll")>
-    Private Shared Function QueryPerformanceFrequency(ByRef lpFrequency As Int64) As Boolean
-    End Function
 
 
 #End Region

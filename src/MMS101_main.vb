@@ -31,8 +31,28 @@ Public Class MMS101_main
 
 	Private timerFrequency As Long
 	Private timerCounterFlag As Boolean = True
-	Private Declare Function QueryPerformanceCounter Lib "kernel32.dll" (ByRef lpPerformanceCount As Long) As Boolean
-	Private Declare Function QueryPerformanceFrequency Lib "kernel32.dll" (ByRef lpFrequency As Long) As Boolean
+
+	Public Enum ColNum
+		ColMoveX = 0
+		ColMoveY = 1
+		ColMoveZ = 2
+		ColRotateX = 3
+		ColRotateY = 4
+		ColRotateZ = 5
+	End Enum
+
+	' Evaluation board index: 0 "Evakit1", 1 "Evakit5".
+	Public Enum cnstEvaluationBoard
+		[Single] = 0
+		Synchro = 1
+	End Enum
+
+	' MODE byte of the status reply (ReadStatus, byte 4).
+	Public Enum cnst_MMS101_ModeConst
+		Not_Start = 1
+		STARTUP = 2
+		BOOT = 3
+	End Enum
 
 	Public Sub New()
 		mcuController = New McuController

@@ -333,7 +333,7 @@ Public Class McuController
         Return DataReceiver()
     End Function
     Public Function ReadStatus() As Byte()
-        Dim data(3) As Byte
+        Dim data(2) As Byte
         'command arrangement
         data(0) = &H54
         data(1) = &H1

@@ -107,22 +107,10 @@ Public Class PyramidForm
     Private timerCounterFlag As Boolean = True
 
 
-    <System.Runtime.InteropServices.DllImport("winmm.dll", CharSet:=System.Runtime.InteropServices.CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
-    Private Shared Function timeGetTime() As Long
-    End Function
-
-    <System.Runtime.InteropServices.DllImport("kernel32", CharSet:=System.Runtime.InteropServices.CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
-    Private Shared Sub Sleep(ByVal dwMilliseconds As Long)
-    End Sub
-
-    <System.Runtime.InteropServices.DllImport("kernel32.dll")> _
-    Private Shared Function QueryPerformanceCounter(ByRef lpPerformanceCount As Long) As Boolean
-    End Function
 
 
-    <System.Runtime.InteropServices.DllImport("kernel32.dll")> _
-    Private Shared Function QueryPerformanceFrequency(ByRef lpFrequency As Long) As Boolean
-    End Function
+
+
 
     Private Sub TabPyramid_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 

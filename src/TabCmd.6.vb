@@ -22,17 +22,8 @@ Partial Public Class TabCmd
 
 #Region "DllImports"
 
-    <DllImport("winmm.dll", EntryPoint:="timeGetTime", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> _
-    Private Shared Function timeGetTime() As Long
-    End Function
 
-    <DllImport("Kernel32", EntryPoint:="QueryPerformanceCounter", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> _
-    Public Shared Function QueryPerformanceCounter(ByRef X As Long) As Short
-    End Function
 
-    <DllImport("Kernel32", EntryPoint:="QueryPerformanceFrequency", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> _
-    Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
-    End Function
 
 #End Region
 

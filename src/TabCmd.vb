@@ -167,18 +167,8 @@ Partial Public Class TabCmd
 
 
     'プロセスカウンタAPI
-    <System.Runtime.InteropServices.DllImport("winmm.dll", EntryPoint:="timeGetTime", ExactSpelling:=True, CharSet:=System.Runtime.InteropServices.CharSet.Ansi, SetLastError:=True)> _
-    Private Shared Function timeGetTime() As Long
-    End Function
 
     'Win32ハイパフォーマンスカウンタAPI
-    <Runtime.InteropServices.DllImport("Kernel32", EntryPoint:="QueryPerformanceCounter", _
-    ExactSpelling:=True, CharSet:=Runtime.InteropServices.CharSet.Ansi, _
-    SetLastError:=True)> _
-    Public Shared Function QueryPerformanceCounter(ByRef X As Long) As Short
-        'DllImport属性を使用しているため、定義のみ行う
-        'この関数を実行してはならない
-    End Function
 
     ''' <summary>
     ''' This gives the performance counter's ticks per second, which stays fixed while the system
@@ -187,13 +177,6 @@ Partial Public Class TabCmd
     ''' readings of 40,000,000 and 42,500,000 give 0.25 s. The value is 64-bit, so the argument has
     ''' to be a ByRef Long; an Integer would be too narrow.
     ''' </summary>
-    <Runtime.InteropServices.DllImport("Kernel32", EntryPoint:="QueryPerformanceFrequency", _
-        ExactSpelling:=True, CharSet:=Runtime.InteropServices.CharSet.Ansi, _
-        SetLastError:=True)> _
-    Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
-        'DllImport属性を使用しているため、定義のみ行う
-        'この関数を実行してはならない
-    End Function
 
 
 End Class

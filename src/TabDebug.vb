@@ -4,7 +4,6 @@ Imports System.IO
 Public Class TabDebug
     Dim stopFlag As Boolean = False 'Stopするときに立てるフラグ
 
-    Private Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Integer)
 
     ''' <summary>
     ''' The time stamp option stays disabled, and the save/load directory starts at the working

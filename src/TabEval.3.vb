@@ -13,7 +13,6 @@ Partial Public Class TabEval
     ''' <summary>
     ''' Millisecond tick count from winmm, used to time the wait between passes.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" Alias "timeGetTime" () As Long
 
 
 #End Region

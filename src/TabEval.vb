@@ -229,7 +229,6 @@ Partial Public Class TabEval
     ''' zero after 2^32 ms (about 49.7 days), so elapsed time should be measured as the difference
     ''' between two readings, not as an absolute value.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long    'マルチメディアタイマー
 
 
 

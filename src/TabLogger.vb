@@ -10,8 +10,6 @@ Public Class TabLogger
     ''' Milliseconds since Windows started. Every elapsed and interval time in this class is the
     ''' difference of two of these readings.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Long
-    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
 
     Private stopFlag As Boolean = True
     ''' <summary>

@@ -22,8 +22,6 @@ Public Class Utilities
 
 #Region "Win32API宣言"
 
-    Private Declare Function timeGetTime Lib "winmm.dll" Alias "timeGetTime" () As Long
-    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
 
 #End Region
 
