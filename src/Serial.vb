@@ -231,6 +231,8 @@ Public Class Serial
     '====================================================================================================
     Public Function ReadData() As Byte()
         SyncLock syncObj
+            ' Mono's SerialPort never raises DataReceived, so bytes waiting in the port are taken here.
+            If rcvBuf.Count = 0 AndAlso IsOpen AndAlso RxSize() > 0 Then receiveHandler(Nothing, Nothing)
             ReDim ReadData(0)
             ' Hands out one byte per call and returns Nothing when the queue is empty.
             If rcvBuf.Count > 0 Then

@@ -1,0 +1,27 @@
+Public Class LauncherTests
+
+    <Fact>
+    Public Sub StartupFileModeOpensItsWindowAndFoldersAreCreated()
+        Dim dir = Ui.TempDir()
+        Directory.CreateDirectory(Path.Combine(dir, "Settings"))
+        File.WriteAllText(Path.Combine(dir, "Settings", "Startup.txt"), "menu,3" & vbCrLf)
+        Dim launcher As New Form_Startup With {.strCurrentDir = dir}
+        Dim opened = Ui.Run(Sub() launcher.Show())
+        Assert.IsType(Of Form_Ethernet)(opened.First())
+        Assert.True(Directory.Exists(Path.Combine(dir, "UserData")))
+        launcher.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub WithoutStartupFileTheMenuIsShownAndItsButtonOpensLogger()
+        Dim dir = Ui.TempDir()
+        Dim launcher As New Form_Startup With {.strCurrentDir = dir}
+        Ui.Run(Sub() launcher.Show())
+        Assert.True(launcher.Visible)
+        Assert.True(Directory.Exists(Path.Combine(dir, "Settings")))
+        Dim opened = Ui.Run(Sub() launcher.Button4.PerformClick())
+        Dim logger = Assert.IsType(Of LoggerForm)(opened.First())
+        Assert.Equal(2, CInt(logger.EvaluationBoardIndex))
+    End Sub
+
+End Class
