@@ -38,7 +38,7 @@ Public Class Agilent34401A
 
     Private defaultAddress As Integer = 22
     Private startTimeofStabilityCheck As Long
-    Private stabilityThermometerTemp As String
+    Public stabilityThermometerTemp As String
     ''' <summary>
     ''' Holds the subsystem name used to build the SENSE queries for NPLC and resolution. Only
     ''' SetMeasureFunction in this class updates it. Until that runs, those queries go to
@@ -110,22 +110,26 @@ Public Class Agilent34401A
         ' Indexed by FunctionType values, so the order must match that enum: DCV, ACV, DCA, ACA,
         ' RES, FRES, FREQ.
         Dim keyWord As String() = {"VOLT:DC", "VOLT:AC", "CURR:DC", "CURR:AC", "RES", "FRES", "FREQ"}
-        Call SetMeasureFunction("CONF:" & keyWord(FunctionType.DCV), "CONF:" & keyWord(FunctionType.ACV), "CONF:" & keyWord(FunctionType.DCA), "CONF:" & keyWord(FunctionType.ACA), "CONF:" & keyWord(FunctionType.RES), "CONF:" & keyWord(FunctionType.FRES), "CONF:" & keyWord(FunctionType.FREQ), mode)
+        Call SetMeasureFunction("CONF:" & keyWord(FunctionType.VoltageDC), "CONF:" & keyWord(FunctionType.VoltageAC), "CONF:" & keyWord(FunctionType.CurrentDC), "CONF:" & keyWord(FunctionType.CurrentAC), "CONF:" & keyWord(FunctionType.Resistance), "CONF:" & keyWord(FunctionType.Resistance4wire), "CONF:" & keyWord(FunctionType.Frequency), mode)
         ' Set after the instrument has been configured. A mode beyond the array end throws here.
         functionMode = keyWord(mode)
     End Sub
 
+    Public Overloads Sub SetMeasureRangeAuto() Implements IAgilent34401A.SetMeasureRangeAuto
+        Call SetMeasureRangeAuto("SENSE:" & functionMode & ":RANG:AUTO ON")
+    End Sub
+
     Public Overrides Property MeasureRangeFix() As String Implements IAgilent34401A.MeasureRangeFix
         Get
-            Return GetMeasureRangeFix()
+            Return GetMeasureRangeFix("SENSE:" & functionMode & ":RANG?")
         End Get
         Set(ByVal value As String)
             ' The current range goes through CDbl and then CStr before the compare, and a write
             ' happens only when the texts differ. Passing "10" matches a reply of "+1.000E+01".
             ' Passing "10.0" does not match, so it causes a redundant write. A reply that is not
             ' numeric makes CDbl throw.
-            If CStr(CDbl(GetMeasureRangeFix())) <> value Then
-                SetMeasureRangeFix(value)
+            If CStr(CDbl(GetMeasureRangeFix("SENSE:" & functionMode & ":RANG?"))) <> value Then
+                SetMeasureRangeFix("SENSE:" & functionMode & ":RANG ", value)
             End If
         End Set
     End Property
@@ -138,7 +142,7 @@ Public Class Agilent34401A
             ' Uses the same compare-then-write rule as the range setter, applied to the NPLC of
             ' the current functionMode.
             If CStr(CDbl(GetNplc())) <> value Then
-                SetNplc(value)
+                SetNplc("SENSE:" & functionMode & ":NPLC ", value)
             End If
         End Set
     End Property

@@ -15,6 +15,18 @@ Public Class Commander
     Private Const FIRMWARE_VERSION As String = "XX1.00"
     Private Const MaxWaitingCount_int As Integer = 10       '最大10回待機処理する
 
+    ''' <summary>
+    ''' Regulator numbers for SwitchRegulator. VDD12 = 0 (1.2 V) and VDDDRV = 5 (4.5 V) as LoggerForm
+    ''' uses them; the others follow in declaration order.
+    ''' </summary>
+    Public Enum EvaBoardPowerKind As Byte
+        VDD12 = 0
+        VDD33
+        VDDDRV = 5
+        VPOS
+        VNEG
+    End Enum
+
 
     '　追加修正
     Private noticeFlag As Boolean = False       'チェースピットの計測の中でコマンドエラーが発生した場合、チェースピットの計測が終わったタイミングでMessageBoxを表示するためのフラグ

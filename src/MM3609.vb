@@ -82,6 +82,18 @@ Public Const AFE_STATUS_STANDBY As Byte = &HC5  ' AFE Status Standby - 90614 0xC
 Public Const AFE_STATUS_IDLE As Byte = &HE5   ' AFE Status Idle - 90614 0xE0 , rest 0xE5
 Public Const AFE_STATUS_ACTIVE As Byte = &HED   ' AFE Status Active - 90614 0xE8 , rest 0xED
 
+' AFE Command error code (CommandError)
+Public Enum ErrorCode As Byte
+    IIC_OK = 0
+End Enum
+
+' AFE Register addresses
+Public Enum Register As Byte
+    REG21 = &H21
+    REG3C = &H3C
+    PCONG = &H54
+End Enum
+
 ''' <summary>
 ''' Nothing until assigned. Readers must handle a missing list.
 ''' </summary>

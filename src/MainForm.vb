@@ -613,7 +613,7 @@ Public Class MainForm
             Me.Commander.Open()
 
             Dim result(16) As Byte
-            result = Me.Commander.SelectMcuBoard(0)
+            result = Me.Commander.SelectBoard()
             If Not (result(0) = 0) Then
                 Return False
             End If

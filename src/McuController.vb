@@ -86,6 +86,9 @@ Public Class McuController
         _commandError = 0
         serial.ClearError()
     End Sub
+    Sub ClearError()
+        serial.ClearError()
+    End Sub
     Public Property TargetPSEL() As Byte
         Get
             Return _targetPSEL
@@ -113,6 +116,11 @@ Public Class McuController
             Return &HFF
         End If
     End Function
+    Public Sub SetTargetMultiSlaveAddress(ByVal devNo As Byte, ByVal address As Byte)
+        If (devNo < SLAVE_NUM_MAX) Then
+            _targetMultiSlaveAddress(devNo) = address
+        End If
+    End Sub
 
     ''' <summary>
     ''' Reads one reply frame: byte 0 is a status, byte 1 the count of bytes that follow, then that
@@ -554,6 +562,87 @@ Public Class McuController
 
     End Sub
 
+    ''' <summary>
+    ''' Sends any MCU command: 54, the count, cmd and the arguments (parameter may be empty).
+    ''' </summary>
+    Public Function TestCommander(ByVal cmd As Byte, ByVal parameter() As Byte) As Byte()
+        Dim data(parameter.Length + 2) As Byte
+        'command arrangement
+        data(0) = &H54
+        data(1) = parameter.Length + 1
+        data(2) = cmd
+        For count As Integer = 0 To parameter.Length - 1
+            data(3 + count) = parameter(count)
+        Next
+
+        'send command
+        serial.Tx(data, data.Length)
+        Return DataReceiver()
+    End Function
+    ''' <summary>
+    ''' Pulses the reset of chip dev.
+    ''' </summary>
+    Public Function ResetSampleAll(ByVal dev As Byte) As Byte()
+        Dim data(3) As Byte
+        'command arrangement
+        data(0) = &H54
+        data(1) = &H2
+        data(2) = &H14
+        data(3) = dev
+
+        'send command
+        serial.Tx(data, data.Length)
+        Return DataReceiver()
+    End Function
+    ''' <summary>
+    ''' level 0 holds chip dev in reset, 1 releases it.
+    ''' </summary>
+    Public Function ResetSample(ByVal dev As Byte, ByVal level As Byte) As Byte()
+        Dim data(4) As Byte
+        'command arrangement
+        data(0) = &H54
+        data(1) = &H3
+        data(2) = &H14
+        data(3) = dev
+        data(4) = level
+
+        'send command
+        serial.Tx(data, data.Length)
+        Return DataReceiver()
+    End Function
+    Public Function ReadProtocol() As Byte()
+        Dim data(2) As Byte
+        'command arrangement
+        data(0) = &H54
+        data(1) = &H1
+        data(2) = &H32
+
+        'send command
+        serial.Tx(data, data.Length)
+        Return DataReceiver()
+    End Function
+    Public Function CheckDRDYB() As Byte()
+        Dim data(2) As Byte
+        'command arrangement
+        data(0) = &H54
+        data(1) = &H1
+        data(2) = &H21
+
+        'send command
+        serial.Tx(data, data.Length)
+        Return DataReceiver()
+    End Function
+    Public Function ReadResultAll() As Byte()
+        Dim data(2) As Byte
+        'command arrangement
+        data(0) = &H54
+        data(1) = &H1
+        data(2) = &H22
+
+        'send command
+        serial.Tx(data, data.Length)
+        Return DataReceiver()
+    End Function
     Public Function ModelSet(ByVal model As Byte) As Byte()
         Dim data(3) As Byte
         'command arrangement

@@ -39,6 +39,7 @@ Public MustInherit Class Multimeter
     Private measureFunctionStatusFlag As Boolean = False                  '測定ファンクション設定済確認フラグ
     Private measureRangeStatusFlag As Boolean = False                     '測定レンジ設定済確認フラグ
     Private triggerSourceStatus As TriggerSourceType                      '　トリガーソースステータス
+    Protected StabilityFlag As Integer = 0                               '安定条件フラグ
 
 #End Region
 

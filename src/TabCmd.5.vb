@@ -243,10 +243,10 @@ Partial Public Class TabCmd
             tempo = tempo & tempLIA(i) & ","
             temporary = temporary + tempLIA(i)
         Next
-        measureADValueTemperature = temporary / measNitarate
-        measureADValueTemperatureLog = tempo
+        ModuleTemporaryData.measureADValueTemperature = temporary / measNitarate
+        ModuleTemporaryData.measureADValueTemperatureLog = tempo
 
-        packchar1 = packchar1 & measureADValueTemperature & "," & Temperature
+        packchar1 = packchar1 & ModuleTemporaryData.measureADValueTemperature & "," & Temperature
         packchar2 = packchar2 & "," & tempo
 
         packchar3 = (time - startTime) / 1000 & "," & packchar1
@@ -509,9 +509,9 @@ Partial Public Class TabCmd
                 tempo = tempo & adValues(i) & ","
                 temporary = temporary + adValues(i)
             Next
-            measureADValueTemperature = temporary / measNitarate
-            measureADValueTemperatureLog = tempo
-            tempValues(count) = measureADValueTemperature
+            ModuleTemporaryData.measureADValueTemperature = temporary / measNitarate
+            ModuleTemporaryData.measureADValueTemperatureLog = tempo
+            tempValues(count) = ModuleTemporaryData.measureADValueTemperature
             temporary = 0
             tempo = ""
             adValues = GetADValue(measNitarate, PRESSURE_OSR, POWER_MODE, 1)
@@ -519,9 +519,9 @@ Partial Public Class TabCmd
                 tempo = tempo & adValues(j) & ","
                 temporary = temporary + adValues(j)
             Next
-            measureADValuePressure = temporary / measNitarate
-            measureADValuePressureLog = tempo
-            pressValues(count) = measureADValuePressure
+            ModuleTemporaryData.measureADValuePressure = temporary / measNitarate
+            ModuleTemporaryData.measureADValuePressureLog = tempo
+            pressValues(count) = ModuleTemporaryData.measureADValuePressure
             tbxCount.Text = count
         Next
 
@@ -565,8 +565,8 @@ Partial Public Class TabCmd
             tempo = tempo & adValues(i)
             temporary = temporary + adValues(i)
         Next
-        measureADValueTemperature = temporary / measNitarate
-        measureADValueTemperatureLog = tempo
+        ModuleTemporaryData.measureADValueTemperature = temporary / measNitarate
+        ModuleTemporaryData.measureADValueTemperatureLog = tempo
         temporary = 0
         tempo = ""
         ' Overwrites the shared time array, so the Time column below holds the pressure sample
@@ -576,7 +576,7 @@ Partial Public Class TabCmd
         FileDir = Application.StartupPath()
         Call Utilities.WriteTextAdd(FileDir & "\ADData" & tbxFileName.Text & ".txt", packchar2)
         For index = 0 To times - 1
-            packchar2 = time(index) & "," & measureADValueTemperatureLog & "," & pressValues(index)
+            packchar2 = time(index) & "," & ModuleTemporaryData.measureADValueTemperatureLog & "," & pressValues(index)
             Call Utilities.WriteTextAdd(FileDir & "\ADData" & tbxFileName.Text & ".txt", packchar2)
         Next
     End Sub
@@ -610,7 +610,7 @@ Partial Public Class TabCmd
         Next
         For index = 0 To times - 1
             ' The temperature field is the log left by the most recent temperature run.
-            packchar = time(index) & "," & measureADValueTemperatureLog & "," & resultValues(index) & "," & macValues(index)
+            packchar = time(index) & "," & ModuleTemporaryData.measureADValueTemperatureLog & "," & resultValues(index) & "," & macValues(index)
             Call Utilities.WriteTextAdd(FileDir & "\M_ACTIVEData" & tbxFileName.Text & ".txt", packchar)
         Next
     End Sub

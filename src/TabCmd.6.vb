@@ -4,9 +4,6 @@ Imports System.IO
 Imports System.Math
 Imports System.Array
 Imports System.Threading
-Imports Driver
-Imports IEspecSH241
-Imports IAgilent34401A
 
 Partial Public Class TabCmd
     Inherits System.Windows.Forms.UserControl
@@ -595,7 +592,7 @@ Partial Public Class TabCmd
         MainForm.Commander.WriteRegister(&H21, &H81)
 
         '----
-        MainForm.Commander.ContinuousGetData(0)
+        MainForm.Commander.StartMeasurement(0)
         '----------------------------
         ReDim Preserve IntegratedTimeMsBuf(10000000)
         ReDim Preserve sensorValue(10000000)
@@ -610,7 +607,7 @@ Partial Public Class TabCmd
         Do
             Dim byte_count As Integer
             Dim byte_buffer() As Byte
-            byte_buffer = MainForm.Commander.Receiver()
+            byte_buffer = MainForm.Commander.DataReceiver()
 
             ' A first byte of FFh leaves the handler at once. Continuous mode is then not stopped,
             ' nothing is saved and the button stays disabled.
@@ -698,7 +695,7 @@ Partial Public Class TabCmd
         ' Stop_Continuous is retried up to 101 times until it returns two zero bytes. The warning
         ' appears once at attempt 90, but retrying continues afterwards.
         For Loop_i = 0 To 100
-            byte_data = MainForm.Commander.Stop_Continuous()
+            byte_data = MainForm.Commander.StopMeasurement()
             If byte_data(0) = &H0 And byte_data(1) = &H0 Then
                 Exit For
             End If

@@ -8,7 +8,7 @@ Partial Public Class TabCmd
         Dim returnStr As String
         ' The reply holds a status byte, then a count byte, then that many data bytes; the loop
         ' shows the count byte and the data bytes after it.
-        Dim array() As Byte = MainForm.Commander.Stop_Continuous
+        Dim array() As Byte = MainForm.Commander.StopMeasurement
         returnStr = array(0)
         For index As Integer = 0 To array(1)
             returnStr += "," & array(index + 1)
@@ -27,12 +27,12 @@ Partial Public Class TabCmd
         Utilities.WaitTime(10)
         loadTabSequenceSetting()
         MainForm.Commander.WriteRegister(33, &H81) ' ExecuteDSP_CMD
-        MainForm.Commander.ContinuousGetData(0) ' commandCurrent
+        MainForm.Commander.StartMeasurement(0) ' commandCurrent
     End Sub
 
     Private Sub btnR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnR.Click
         MainForm.Commander.ClearCommandError()
-        Dim array() As Byte = MainForm.Commander.Receiver
+        Dim array() As Byte = MainForm.Commander.DataReceiver
         If array(0) = 255 Then
             tbxTest.Text = array(0) & "," & array(1)
         Else

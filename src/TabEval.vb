@@ -2,7 +2,6 @@ Imports System.Timers
 Imports System.IO.Ports
 Imports NPlot
 Imports System.Drawing.Drawing2D
-Imports KeiSoku
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class TabEval
@@ -140,6 +139,7 @@ Partial Public Class TabEval
     ''' be checked before use.
     ''' </summary>
     Dim Chamber As EspecSH241
+    Dim Thermometer As Agilent34401A
     ''' <summary>
     ''' Integer field, so it starts at 0 with the control.
     ''' </summary>

@@ -1758,7 +1758,7 @@ Public Class TabLogger
                 MemorySetteing()
                 MainForm.Commander.WriteRegister(&H76, &H80)     '### chSel yplus(current feed)
                 MainForm.Commander.WriteRegister(&H21, &H81)    '### start continuous conversion
-                MainForm.Commander.ContinuousGetData(&H0)
+                MainForm.Commander.StartMeasurement(&H0)
                 ' Arrays are presized to 10,000,001 entries so the read loop never reallocates.
                 ' They are cut to loggerCount entries after the loop.
                 ReDim Preserve loggercnt(0 To 10000000)
@@ -1779,7 +1779,7 @@ Public Class TabLogger
                 ' earlier.
                 Do While i <= 1000000
                     '-----store Master FIFO buffer-----
-                    rData2 = MainForm.Commander.Receiver  '# Master FIFO to PC(Buffer)
+                    rData2 = MainForm.Commander.DataReceiver  '# Master FIFO to PC(Buffer)
                     If rData2(0) = &HFF Then
                         MainForm.Commander.ClearError()
                         Exit Do
@@ -1870,7 +1870,7 @@ Public Class TabLogger
                 ' Retries the stop until the first two returned bytes are both zero. That is at
                 ' most 91 tries, j from 0 to 90, since the loop exits when j reaches repeatCount.
                 For j = 0 To 100
-                    Trim = MainForm.Commander.Stop_Continuous()
+                    Trim = MainForm.Commander.StopMeasurement()
                     If (Trim(0) = 0 And Trim(1) = 0) Then
                         Exit For
                     End If

@@ -1,5 +1,3 @@
-Imports MyDefine
-Imports MyBasicFunction.BasicFunction
 Partial Public Class TabNVMWrite
     Inherits System.Windows.Forms.UserControl
 

@@ -1,4 +1,3 @@
-Imports ForceSensor_EvaluationProgram.FS6060_Commands_Wrapper
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class TabNVMWrite

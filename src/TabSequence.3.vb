@@ -1,7 +1,6 @@
 Partial Public Class TabSequence
     Inherits System.Windows.Forms.UserControl
 
-    Private Property tabSequenceError As Boolean
 
     Private Sub TabSequence_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strFilename As String

@@ -3,7 +3,6 @@ Partial Public Class TabSequence
 
 #Region "Global Variable"
 
-    Private Property tabSequenceError As Boolean
 
 #End Region
 

@@ -131,7 +131,7 @@ Partial Public Class TabSequence
     Private Const COEFF_LIST_SIZE As Byte = 18
     Private Const DEBUG_CODE As Byte = &H1
 
-    Private _tabSequenceError As Boolean = False
+    Private tabSequenceError As Boolean = False
     ''' <summary>
     ''' The run and pause flags are separate, so a paused run can keep its counter and resume from
     ''' it.
