@@ -7,11 +7,11 @@ Partial Public Class TabNVMWrite
         DataGridView1.RowHeadersDefaultCellStyle.BackColor = Color.LightGray
 
         '=========================
-        Dim initimparray1() As String = {"", "", "", "", ""}
-        Dim initimparray2() As String = {"", "", "", "", ""}
-        Dim initimparray3() As String = {"", "", "", "", ""}
-        Dim initimparray4() As String = {"", "", "", "", ""}
-        Dim initimparray5() As String = {"", "", "", "", ""}
+        Dim initimparray1() As String = {"", "", "", ""}
+        Dim initimparray2() As String = {"", "", "", ""}
+        Dim initimparray3() As String = {"", "", "", ""}
+        Dim initimparray4() As String = {"", "", "", ""}
+        Dim initimparray5() As String = {"", "", "", ""}
         Dim bank10array(1, 4) As Object
         Dim userbankarray(,) As Object
         Dim i As Integer
