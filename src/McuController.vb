@@ -583,65 +583,22 @@ Public Class McuController
     ''' Pulses the reset of chip dev.
     ''' </summary>
     Public Function ResetSampleAll(ByVal dev As Byte) As Byte()
-        Dim data(3) As Byte
-        'command arrangement
-        data(0) = &H54
-        data(1) = &H2
-        data(2) = &H14
-        data(3) = dev
-
-        'send command
-        serial.Tx(data, data.Length)
-        Return DataReceiver()
+        Return TestCommander(&H14, {dev})
     End Function
     ''' <summary>
     ''' level 0 holds chip dev in reset, 1 releases it.
     ''' </summary>
     Public Function ResetSample(ByVal dev As Byte, ByVal level As Byte) As Byte()
-        Dim data(4) As Byte
-        'command arrangement
-        data(0) = &H54
-        data(1) = &H3
-        data(2) = &H14
-        data(3) = dev
-        data(4) = level
-
-        'send command
-        serial.Tx(data, data.Length)
-        Return DataReceiver()
+        Return TestCommander(&H14, {dev, level})
     End Function
     Public Function ReadProtocol() As Byte()
-        Dim data(2) As Byte
-        'command arrangement
-        data(0) = &H54
-        data(1) = &H1
-        data(2) = &H32
-
-        'send command
-        serial.Tx(data, data.Length)
-        Return DataReceiver()
+        Return TestCommander(&H32, {})
     End Function
     Public Function CheckDRDYB() As Byte()
-        Dim data(2) As Byte
-        'command arrangement
-        data(0) = &H54
-        data(1) = &H1
-        data(2) = &H21
-
-        'send command
-        serial.Tx(data, data.Length)
-        Return DataReceiver()
+        Return TestCommander(&H21, {})
     End Function
     Public Function ReadResultAll() As Byte()
-        Dim data(2) As Byte
-        'command arrangement
-        data(0) = &H54
-        data(1) = &H1
-        data(2) = &H22
-
-        'send command
-        serial.Tx(data, data.Length)
-        Return DataReceiver()
+        Return TestCommander(&H22, {})
     End Function
     Public Function ModelSet(ByVal model As Byte) As Byte()
         Dim data(3) As Byte
