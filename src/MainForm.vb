@@ -236,9 +236,6 @@ Public Class MainForm
 
     End Sub
     Private Sub MainForm_close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosing
-        If demo.Enabled Then
-            demo.TabDemo_Closing()
-        End If
         If eval.Enabled Then
             eval.TabEval_Closing()
         End If
@@ -251,6 +248,11 @@ Public Class MainForm
             reg12_OFF()
             reg58_OFF()
             reg45_OFF()
+        End If
+        ' The demo closes the shared port as LoggerForm's closing does, so it is stopped after the
+        ' rails are switched off.
+        If demo.Enabled Then
+            demo.TabDemo_Closing()
         End If
 
         '以下 MainSettingsに書く  WindowControl

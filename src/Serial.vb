@@ -233,11 +233,9 @@ Public Class Serial
         SyncLock syncObj
             ' Mono's SerialPort never raises DataReceived, so bytes waiting in the port are taken here.
             If rcvBuf.Count = 0 AndAlso IsOpen AndAlso RxSize() > 0 Then receiveHandler(Nothing, Nothing)
-            ReDim ReadData(0)
             ' Hands out one byte per call and returns Nothing when the queue is empty.
             If rcvBuf.Count > 0 Then
-                ReadData(0) = CByte(rcvBuf.Dequeue)
-                Return [ReadData]
+                Return New Byte() {CByte(rcvBuf.Dequeue)}
             End If
             Return Nothing
         End SyncLock
