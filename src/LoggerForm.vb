@@ -232,6 +232,7 @@ Public Class LoggerForm
             'ボタンの制御
             btnInit.Enabled = True
             gpbComSelect.Enabled = False
+            btnChangeDemo.Enabled = True
 
 
             If EvaluationBoardIndex = 2 Then
@@ -1267,6 +1268,7 @@ Public Class LoggerForm
         ComPortFlag = True       ''com接続されたことを記憶
         btnSave.Enabled = True
         gbxSeparator.Enabled = True
+        btnChangeDemo.Enabled = True
         If EvaluationBoardIndex = 2 Then
         Else
             gbxPower.Enabled = True    '電源スイッチ
