@@ -236,8 +236,7 @@ Public Class Serial
             ReDim ReadData(0)
             ' Hands out one byte per call and returns Nothing when the queue is empty.
             If rcvBuf.Count > 0 Then
-                ReadData(0) = CByte(rcvBuf.Dequeue)
-                Return [ReadData]
+                Return New Byte() {CByte(rcvBuf.Dequeue)}
             End If
             Return Nothing
         End SyncLock
