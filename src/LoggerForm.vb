@@ -268,7 +268,7 @@ Public Class LoggerForm
 
         ' シリアルポートを閉じる
         main.mcuController.Close()
-        Me.Dispose()
+        ' Not disposed here: under Mono, disposing a modal form inside its own loop ends the next dialog at once.
 
     End Sub
     Private Sub LoggerForm_closing(sender As Object, e As EventArgs) Handles MyBase.FormClosing
@@ -1002,7 +1002,7 @@ Public Class LoggerForm
         sw.Close()
 
         Me.Close()
-        Me.Dispose()
+        ' Not disposed here: under Mono, disposing a modal form inside its own loop ends the next dialog at once.
 
         Dim childForm As New PyramidForm
 

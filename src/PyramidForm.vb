@@ -218,7 +218,7 @@ Public Class PyramidForm
     Private Sub PyramidForm_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ''シリアルポートがオープンされている場合はクローズする
         main.mcuController.Close()
-        Dispose()
+        ' Not disposed here: under Mono, disposing a modal form inside its own loop ends the next dialog at once.
     End Sub
     ''' <summary>
     ''' Shutdown order: stop and wait for the logging thread, switch both regulators off while the
@@ -1066,7 +1066,7 @@ Public Class PyramidForm
         sw.Close()
 
         Me.Close()
-        Dispose()
+        ' Not disposed here: under Mono, disposing a modal form inside its own loop ends the next dialog at once.
 
         Dim LoggerForm As LoggerForm = New LoggerForm
         LoggerForm.model_select = model_select

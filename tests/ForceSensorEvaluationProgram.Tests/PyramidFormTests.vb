@@ -8,8 +8,7 @@ Imports Res = ForceSensor_EvaluationProgram.My.Resources.Resources
 ''' </summary>
 Public Class PyramidFormTests
 
-    Private Shared ReadOnly Force As Double() = Environment.GetEnvironmentVariable("BOARD_FORCE").Split(","c).
-        Select(Function(s) Double.Parse(s, CultureInfo.InvariantCulture)).ToArray()
+    Private Shared ReadOnly Force As Double() = Boards.Force
 
     ''' <summary>A LoggerForm (Evakit1) connected to the stand-in, in a fresh working folder.</summary>
     Private Shared Function ConnectedLogger() As LoggerForm
@@ -80,21 +79,30 @@ Public Class PyramidFormTests
     <Fact>
     Public Sub DemoButtonIsEnabledByConnectingAndOpensTheViewOnTheHandedOverPort()
         Directory.CreateDirectory(Path.Combine(Ui.TempDir(), "Settings"))
-        Dim unconnected As New LoggerForm With {.EvaluationBoardIndex = 0}
-        Ui.Run(Sub() unconnected.Show())
-        Assert.False(unconnected.btnChangeDemo.Enabled)
-        Ui.Run(Sub() unconnected.Close())
-
-        Dim logger = ConnectedLogger()
-        Assert.True(logger.btnChangeDemo.Enabled)
-        Dim fw = "", portOpen = False
-        Dim opened = Ui.Run(Sub() logger.btnChangeDemo.PerformClick(),
+        Dim launcher As New Form_Startup
+        Ui.Run(Sub() launcher.Show())
+        Dim demoBefore = True, demoAfter = False, fw = "", portOpen = False
+        ' From the launcher, as a user goes: LoggerForm and then the view are modal windows.
+        Dim opened = Ui.Run(Sub() launcher.Button1.PerformClick(),
                             Sub(f)
-                                fw = DirectCast(f, PyramidForm).tssFirmwareVersion.Text
-                                portOpen = DirectCast(f, PyramidForm).main.mcuController.IsOpen
-                                f.Close()
+                                Dim l = TryCast(f, LoggerForm)
+                                If l IsNot Nothing Then
+                                    demoBefore = l.btnChangeDemo.Enabled
+                                    l.cbxPortName.Text = Environment.GetEnvironmentVariable("BOARD_PORT")
+                                    l.BeginInvoke(New MethodInvoker(Sub()
+                                                                        l.btnSetComport.PerformClick()
+                                                                        demoAfter = l.btnChangeDemo.Enabled
+                                                                        l.btnChangeDemo.PerformClick()
+                                                                    End Sub))
+                                Else
+                                    fw = DirectCast(f, PyramidForm).tssFirmwareVersion.Text
+                                    portOpen = DirectCast(f, PyramidForm).main.mcuController.IsOpen
+                                    f.Close()
+                                End If
                             End Sub)
-        Assert.IsType(Of PyramidForm)(Assert.Single(opened))
+        Assert.Equal({GetType(LoggerForm), GetType(PyramidForm)}, opened.Select(Function(f) f.GetType()))
+        Assert.False(demoBefore)
+        Assert.True(demoAfter)
         Assert.Equal("Firmware Version : 2.0.0.0", fw)
         Assert.True(portOpen)
     End Sub
@@ -254,21 +262,28 @@ Public Class PyramidFormTests
 
     <Fact>
     Public Sub LoggerButtonSavesAndReturnsToLoggerWithThePortHandedOver()
-        WithPyramid(Sub(p)
-                        p.cbxVertexDirection.SelectedIndex = 3
-                        Dim ready = False, demo = False
-                        Dim opened = Ui.Run(Sub() p.btnChangeLogger.PerformClick(),
-                                            Sub(f)
-                                                Dim l = DirectCast(f, LoggerForm)
-                                                ready = l.ComPortFlag AndAlso l.btnInit.Enabled AndAlso l.main.mcuController.IsOpen
-                                                demo = l.btnChangeDemo.Enabled
-                                                f.Close()
-                                            End Sub)
-                        Assert.IsType(Of LoggerForm)(Assert.Single(opened))
-                        Assert.True(ready)
-                        Assert.True(demo)
-                        Assert.Contains("VertexDirection,3", IO.File.ReadAllLines(Path.Combine("Settings", "PyramidSettings.txt")))
-                    End Sub)
+        Dim logger = ConnectedLogger()
+        Ui.Run(Sub() logger.Close())
+        Dim p As New PyramidForm With {.EvaluationBoardIndex = 0}
+        Ui.Run(Sub() logger.SetComport(p))
+        Dim ready = False, demo = False
+        ' The view is modal, as the Demo button shows it, and opens the logger modal in turn.
+        Dim opened = Ui.Run(Sub() p.ShowDialog(),
+                            Sub(f)
+                                If f Is p Then
+                                    p.cbxVertexDirection.SelectedIndex = 3
+                                    p.BeginInvoke(New MethodInvoker(AddressOf p.btnChangeLogger.PerformClick))
+                                Else
+                                    Dim l = DirectCast(f, LoggerForm)
+                                    ready = l.ComPortFlag AndAlso l.btnInit.Enabled AndAlso l.main.mcuController.IsOpen
+                                    demo = l.btnChangeDemo.Enabled
+                                    f.Close()
+                                End If
+                            End Sub)
+        Assert.Equal({GetType(PyramidForm), GetType(LoggerForm)}, opened.Select(Function(f) f.GetType()))
+        Assert.True(ready)
+        Assert.True(demo)
+        Assert.Contains("VertexDirection,3", IO.File.ReadAllLines(Path.Combine("Settings", "PyramidSettings.txt")))
     End Sub
 
 End Class
