@@ -28,8 +28,9 @@
 ' - Registers: 256 per chip, read back as written, except 22 (bit 0, sequencer counter reset,
 '   completes at once: reads back without bit 0) and 54 (PCONG: after an NVM read, 08 if that cell
 '   is programmed, 07 if it is blank).
-' - NVM: three 256-byte areas per chip, chosen by register 3D (0, 1, 2); E6 a v stores and marks the
-'   cell programmed. Area 2 holds the factory analog-trim block ("bank10", bytes 0..18: 10, 00, four
+' - NVM: three 256-byte areas per chip, chosen by register 3D (0, 1, 2); E6 a v programs the cell
+'   (one-time programmable: the bits of v are ORed into it, so rewriting other data shows up at
+'   the verify) and marks it programmed. Area 2 holds the factory analog-trim block ("bank10", bytes 0..18: 10, 00, four
 '   trim bytes, zeros, CRC-8 poly 8D over bytes 0..17) that TabCalibration/TabNVMWrite read.
 ' - Sequencer RAM (D2/E2) 256 bytes; MAC RAM (D4/E4) 256 words of 4 bytes, read back as written.
 '   MAC RAM 60+c of chip d is coefficient (d, c) of the 6x6 matrix read by MCU 27; at power-up the
@@ -387,7 +388,9 @@ Public Class AfeChips
                     End If
                 Case &HE6
                     If cmd.Length >= 3 Then
-                        nvm(Area, cmd(1)) = cmd(2)
+                        ' One-time programmable: a write can only set bits, so a cell written
+                        ' again with other data keeps the bits it already had.
+                        nvm(Area, cmd(1)) = nvm(Area, cmd(1)) Or cmd(2)
                         nvmProgrammed(Area, cmd(1)) = True
                     End If
                     ' Other codes (oscillator, sequencer, power selects, B0+2b bank switch) are
