@@ -39,14 +39,13 @@ Partial Public Class TabNVMWrite
             If Not abort Then
 
                 For i = 0 To 3
-                    ' The first = assigns and the second compares, so a flag is True only when the
-                    ' stored entry equals its bank index; for example areaStatus(2, 0) = 2 marks
-                    ' bank 2 of the initial area as written.
-                    areaStatusInitialSetting(slave, i) = areaStatus(i, 0) = i
-                    areaStatusUserSetting(slave, i) = areaStatus(i, 1) = i
-                    areaStatusSequencerSetting(slave, i) = areaStatus(i, 2) = i
-                    areaStatusCoefficientSetting(slave, i) = areaStatus(i, 3) = i
-                    areaStatusChecksumSetting(slave, i) = areaStatus(i, 4) = i
+                    ' A PCONG read of 7 marks a blank cell (as CheckTopLevelBank takes it); any
+                    ' other value marks that bank of the area as written.
+                    areaStatusInitialSetting(slave, i) = areaStatus(i, 0) <> 7
+                    areaStatusUserSetting(slave, i) = areaStatus(i, 1) <> 7
+                    areaStatusSequencerSetting(slave, i) = areaStatus(i, 2) <> 7
+                    areaStatusCoefficientSetting(slave, i) = areaStatus(i, 3) <> 7
+                    areaStatusChecksumSetting(slave, i) = areaStatus(i, 4) <> 7
                 Next
                 ' Read Area 0x60
                 MainForm.Commander.WriteRegister(60, &H0)
@@ -572,6 +571,10 @@ Partial Public Class TabNVMWrite
         Loop While slave <= 5
 
         MessageBox.Show(re)
+        If (MainForm.Commander.TargetPSEL = 0) Then
+            ' free reset pin
+            clearAllResetAssertion()
+        End If
         Me.Enabled = True
     End Sub
 
