@@ -39,7 +39,7 @@ Partial Public Class TabEval
             ' The target is re-sent on every pass, so the chamber is driven to inputTemp(value)
             ' for the whole wait.
             Chamber.TargetTemperature = inputTemp(value)                                      ' 目標値をセットする
-            stabilityChamGo = Chamber.CheckStability(inputTemp(value), 100, inputChamberStabilityTime)
+            stabilityChamGo = Chamber.CheckStability(inputTemp(value), 0.3, inputChamberStabilityTime)
             ' DoEvents lets the stop button click set StopBtnPushFlag; without it this loop could
             ' only end on stability or timeout.
             System.Windows.Forms.Application.DoEvents()

@@ -3,6 +3,13 @@
 ' whatever is put in LangInt.Instruments under its primary address: a Function that takes the
 ' command string written to it and returns its reply (without terminator), or Nothing for no
 ' reply. With no instrument at an address, ibln reports no listener, as a real bus does.
+'
+' Instruments on the bus come from settings, read at first use of LangInt:
+'   GPIB_INSTRUMENTS   comma-separated kind@address, kind = chamber or meter, e.g.
+'                      "chamber@1,meter@4" (the addresses TabEval uses). A meter sits in the first
+'                      chamber listed (its Pt100 reads that chamber's temperature), else in 25 C air.
+'   GPIB_CHAMBER_RATE  how fast a chamber's temperature moves, C per second (default 0.05).
+' The instruments themselves are in Instruments.vb (ChamberStandIn, MeterStandIn).
 Namespace NationalInstruments.NI4882
 
     Public Class LangInt
@@ -23,6 +30,26 @@ Namespace NationalInstruments.NI4882
         Private Shared ReadOnly devices As New Dictionary(Of Integer, Integer)
         Private Shared ReadOnly pending As New Dictionary(Of Integer, String)
         Private Shared ReadOnly busLock As New Object
+
+        ' Puts the instruments named by GPIB_INSTRUMENTS on the bus (see the header).
+        Shared Sub New()
+            Dim spec As String = Environment.GetEnvironmentVariable("GPIB_INSTRUMENTS")
+            If String.IsNullOrEmpty(spec) Then Return
+            Dim rate As Double
+            If Not Double.TryParse(Environment.GetEnvironmentVariable("GPIB_CHAMBER_RATE"), Globalization.NumberStyles.Float,
+                                   Globalization.CultureInfo.InvariantCulture, rate) Then rate = 0.05
+            Dim entries = spec.Split(","c).Select(Function(e) e.Trim().ToLowerInvariant().Split("@"c)).ToList()
+            Dim chamber As ChamberStandIn = Nothing
+            For Each e In entries.Where(Function(x) x(0) = "chamber")
+                Dim c As New ChamberStandIn(rate)
+                If chamber Is Nothing Then chamber = c
+                Instruments(CInt(e(1))) = AddressOf c.Command
+            Next
+            For Each e In entries.Where(Function(x) x(0) = "meter")
+                Dim m As New MeterStandIn(chamber)
+                Instruments(CInt(e(1))) = AddressOf m.Command
+            Next
+        End Sub
 
         Private _ibsta As Integer
         Private _iberr As Integer
