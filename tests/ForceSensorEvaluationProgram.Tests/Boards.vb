@@ -1,4 +1,6 @@
+Imports System.Diagnostics
 Imports System.Globalization
+Imports System.Threading
 
 ''' <summary>
 ''' Test helper: the force the board stand-ins report, and the MainForm program as its start runs
@@ -9,6 +11,8 @@ Friend Module Boards
     ''' <summary>Fx, Fy, Fz (N), Mx, My, Mz (Nm) that every stand-in reports (BOARD_FORCE).</summary>
     Public ReadOnly Force As Double() = Environment.GetEnvironmentVariable("BOARD_FORCE").Split(","c).
         Select(Function(v) Double.Parse(v, CultureInfo.InvariantCulture)).ToArray()
+
+    Private nextTty As Integer = CInt(Environment.GetEnvironmentVariable("BOARD_TTY_NEXT"))
 
     ''' <summary>
     ''' Shows MainForm in a fresh working folder, picks port in COM box 0 and presses Set. On an I2C
@@ -38,5 +42,24 @@ Friend Module Boards
     Public Sub CloseMainForm(f As MainForm)
         Ui.Run(Sub() f.Close())
     End Sub
+
+    ''' <summary>
+    ''' Starts one more serial board stand-in, a board with its NVM as it left the factory, for a
+    ''' test that programs NVM (it can be written only once); returns its port. tests/run stops it.
+    ''' </summary>
+    Public Function NewBoard(Optional protocol As String = "i2c") As String
+        Dim tty = Interlocked.Increment(nextTty)
+        Dim args = String.Format("""{0}"" --tty {1} --dir ""{2}"" --force {3} --protocol {4}",
+                                 Environment.GetEnvironmentVariable("BOARD_START"), tty,
+                                 Path.Combine(Environment.GetEnvironmentVariable("BOARD_RUN_DIR"), "board" & tty),
+                                 Environment.GetEnvironmentVariable("BOARD_FORCE"), protocol)
+        Dim start As New ProcessStartInfo("bash", args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(start)
+            Dim port = p.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.None).
+                First(Function(l) l.StartsWith("PORT=")).Substring(5)
+            p.WaitForExit()
+            Return port
+        End Using
+    End Function
 
 End Module

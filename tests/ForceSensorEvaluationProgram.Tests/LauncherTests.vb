@@ -5,11 +5,17 @@ Public Class LauncherTests
         Dim dir = Ui.TempDir()
         Directory.CreateDirectory(Path.Combine(dir, "Settings"))
         File.WriteAllText(Path.Combine(dir, "Settings", "Startup.txt"), "menu,3" & vbCrLf)
-        Dim launcher As New Form_Startup With {.strCurrentDir = dir}
-        Dim opened = Ui.Run(Sub() launcher.Show())
+        Dim opened As List(Of Form) = Nothing
+        ' The launcher ends this path with Application.Exit, which under Mono leaves its thread's
+        ' message queue quitting, so it runs on a thread of its own.
+        Dim own = New Threading.Thread(Sub()
+                                          Dim launcher As New Form_Startup With {.strCurrentDir = dir}
+                                          opened = Ui.Run(Sub() launcher.Show())
+                                      End Sub)
+        own.Start()
+        own.Join()
         Assert.IsType(Of Form_Ethernet)(opened.First())
         Assert.True(Directory.Exists(Path.Combine(dir, "UserData")))
-        launcher.Dispose()
     End Sub
 
     <Fact>
