@@ -684,7 +684,7 @@ Partial Public Class Form_Ethernet
     ''' Toggles calibration. Turning it on averages recent logged samples of all five sensors into
     ''' offset, whichever sensors are selected; turning it off zeroes every offset.
     ''' </summary>
-    Private Sub btnCalib_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnCalib_Click(sender As System.Object, e As System.EventArgs) Handles btnCalib.Click
 
         If (calibFlag = True) Then
             calibFlag = False
