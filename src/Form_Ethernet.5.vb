@@ -142,7 +142,7 @@ Partial Public Class Form_Ethernet
                         If result = 0 Then
 
                             '受診RAWデータ確認
-                            Dim rcvByteCnt As UInt16 = CUShort(Convert.ToUInt16(CStr(data(4)), 16) * 256 + Convert.ToUInt16(CStr(data(5)), 16))
+                            Dim rcvByteCnt As UInt16 = CUShort(data(4) * 256 + data(5))
 
                             '受診RAWデータ確認　※この単位2ビグトで取得する必要があり
                             If rcvByteCnt <> 0 Then
