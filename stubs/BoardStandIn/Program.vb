@@ -354,9 +354,8 @@ Module Program
     Private Function UdpData() As Byte()
         Dim r(10 + 18 * UDP_SENSORS - 1) As Byte
         If udpState <> 4 Then Return r
-        ' Form_Ethernet reads the index bytes through CStr(byte) parsed as hex, which overflows
-        ' for a high byte above 99, so the index wraps from 25599 back to 1.
-        sampleIndex = If(sampleIndex >= 25599, 1, sampleIndex + 1)
+        ' A UInt16 counter that skips 0 (0 means no new data).
+        sampleIndex = If(sampleIndex >= UShort.MaxValue, 1, sampleIndex + 1)
         r(4) = CByte(sampleIndex >> 8)
         r(5) = CByte(sampleIndex And &HFF)
         Dim us As Long = lastSample.ElapsedTicks * 1000000L \ Stopwatch.Frequency
