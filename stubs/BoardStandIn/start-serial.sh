@@ -65,6 +65,8 @@ for _ in $(seq 50); do [ -e "$port" ] && [ -e "$dir/board" ] && break; sleep 0.1
 
 mono "$exe" serial "$dir/board" "${args[@]+"${args[@]}"}" >"$dir/standin.log" 2>&1 &
 echo $! >>"$dir/pids"
+# Ready once it has opened its end of the pair.
+for _ in $(seq 300); do grep -q "serial on" "$dir/standin.log" 2>/dev/null && break; sleep 0.1; done
 echo "$port" >"$dir/port"
 echo "PORT=$port"
 echo "MONO_CONFIG=$cfg"
