@@ -7,8 +7,7 @@ Public Class EthernetTests
 
     Private ReadOnly dir As String = Ui.TempDir()
     Private ReadOnly boardPort As Integer = Integer.Parse(If(Environment.GetEnvironmentVariable("BOARD_UDP_PORT"), "47001"))
-    Private ReadOnly force As Double() = Environment.GetEnvironmentVariable("BOARD_FORCE").Split(","c).
-        Select(Function(s) Double.Parse(s, Globalization.CultureInfo.InvariantCulture)).ToArray()
+    Private ReadOnly force As Double() = Boards.Force
     Private ReadOnly xunitContext As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
     Private form As Form_Ethernet = Open()
 
