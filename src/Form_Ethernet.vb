@@ -87,14 +87,4 @@ Partial Public Class Form_Ethernet
     Private drawNowTimerCount As Long
 
 
-    ''' <summary>
-    ''' QueryPerformanceCounter writes the current tick count into the ByRef argument and returns
-    ''' True on success. A 64-bit Long matches the counter's LARGE_INTEGER size.
-    ''' </summary>
-
-    ''' <summary>
-    ''' QueryPerformanceFrequency gives the number of counter ticks per second. This value is fixed
-    ''' at system start, so reading it once is enough.
-    ''' </summary>
-
 End Class

@@ -166,17 +166,6 @@ Partial Public Class TabCmd
     ' @since 3.0.0.0
 
 
-    'プロセスカウンタAPI
-
-    'Win32ハイパフォーマンスカウンタAPI
-
-    ''' <summary>
-    ''' This gives the performance counter's ticks per second, which stays fixed while the system
-    ''' runs, so one reading can be reused. Elapsed seconds are the difference of two
-    ''' QueryPerformanceCounter readings divided by this value. With 10,000,000 ticks per second,
-    ''' readings of 40,000,000 and 42,500,000 give 0.25 s. The value is 64-bit, so the argument has
-    ''' to be a ByRef Long; an Integer would be too narrow.
-    ''' </summary>
 
 
 End Class
