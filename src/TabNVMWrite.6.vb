@@ -374,14 +374,14 @@ Partial Public Class TabNVMWrite
 
         Dim Side As Byte = &H7F
 
-        ' Both regulator boxes must be checked before anything is sent. This early exit returns 1
-        ' without writing anything.
+        ' Both regulator boxes must be checked before anything is sent; otherwise it fails without
+        ' writing anything.
         If (MainForm.cb_reg12.Checked = True And MainForm.cb_reg33.Checked = True) Then
 
         Else
             MessageBox.Show("NG:For NVM writing, This application allowed to supply power through only MM3609 Controller." _
                      + Environment.NewLine + "Please enable regulator by clicking on check box.")
-            NVMProgramMainRoutine = 1
+            NVMProgramMainRoutine = 0
             Exit Function
 
 

@@ -266,4 +266,27 @@ Public Class TabNVMWriteTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub NvmWriteWithThe33VRailOffIsRefusedAndReportedAsFailed()
+        Dim f = Open()
+        Try
+            Dim t = f.nvmWrite
+            ' With the initial setting done, the write goes straight to NVMProgramMainRoutine.
+            CheckArea(f)
+            Click(t.btnPdGet)
+            Click(t.btnGetTRIM)
+            Click(t.btnWriteInitialSetupValue)
+            CheckArea(f)
+            Dim bank = CInt(t.cbChecksumBank_Fx.Text.Substring(4))
+            f.cb_reg33.Checked = False
+            Dim texts = Click(t.btnWriteNVM)
+            Assert.StartsWith("NG:For NVM writing", texts(0))
+            Assert.Equal("NVM Writing failed.(dev:0)", texts.Last())
+            ' The checksum pass programs bytes 126 and 127 of the checksum bank; they stay blank.
+            Assert.Equal({0, 0}, {126, 127}.Select(Function(a) CInt(ReadNvm(f, 0, CByte(bank \ 2), CByte((bank Mod 2) * &H80 + a)))))
+        Finally
+            Boards.CloseMainForm(f)
+        End Try
+    End Sub
+
 End Class
