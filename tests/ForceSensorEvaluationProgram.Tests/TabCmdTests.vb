@@ -6,28 +6,8 @@ Imports ForceSensor_EvaluationProgram.My.Resources
 ''' </summary>
 Public Class TabCmdTests
 
-    ''' <summary>
-    ''' The lamp images are identical blank placeholders and each My.Resources access makes a new
-    ''' Bitmap, so while a test runs My.Resources hands out one Bitmap per name: a lamp then shows
-    ''' Light_on exactly when its Image is that object.
-    ''' </summary>
-    Private Class OneBitmapPerName
-        Inherits Global.System.Resources.ResourceManager
-        Private ReadOnly made As New Dictionary(Of String, Object)
-        Public Sub New(inner As Global.System.Resources.ResourceManager)
-            MyBase.New(inner.BaseName, GetType(MainForm).Assembly)
-        End Sub
-        Public Overrides Function GetObject(name As String, culture As Globalization.CultureInfo) As Object
-            If Not made.ContainsKey(name) Then made(name) = MyBase.GetObject(name, culture)
-            Return made(name)
-        End Function
-    End Class
-
     ''' <summary>Opens MainForm on the I2C board, shows the Cmd tab (which loads it) and runs body.</summary>
     Private Shared Sub WithCmdTab(body As Action(Of MainForm, TabCmd), Optional board As String = "BOARD_PORT")
-        Dim manager = GetType(Resources).GetField("resourceMan", BindingFlags.NonPublic Or BindingFlags.Static)
-        Dim original = Resources.ResourceManager
-        manager.SetValue(Nothing, New OneBitmapPerName(original))
         Dim f = Boards.OpenMainForm(Environment.GetEnvironmentVariable(board))
         Try
             Dim cmd = CType(GetType(MainForm).GetField("cmd", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), TabCmd)
@@ -36,7 +16,6 @@ Public Class TabCmdTests
             body(f, cmd)
         Finally
             Boards.CloseMainForm(f)
-            manager.SetValue(Nothing, original)
         End Try
     End Sub
 
@@ -50,8 +29,9 @@ Public Class TabCmdTests
         Return Ui.Run(Sub() b.PerformClick()).Select(Function(w) Ui.MessageText(w)).ToArray()
     End Function
 
+    ''' <summary>A lamp is lit when it shows Light_on's colour.</summary>
     Private Shared Function Lit(pb As PictureBox) As Boolean
-        Return pb.Image Is Resources.Light_on
+        Return CType(pb.Image, Drawing.Bitmap).GetPixel(8, 8) = Resources.Light_on.GetPixel(8, 8)
     End Function
 
     <Theory>
