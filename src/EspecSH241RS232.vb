@@ -46,9 +46,6 @@ Public Class EspecSH241RS232
     ''' </summary>
     Public stabilityChamberTemp As String                       '安定時の恒温槽温度
 
-    ''' <summary>
-    ''' Millisecond tick counter, used only to time the stability period.
-    ''' </summary>
 
 #End Region
 

@@ -10,9 +10,6 @@ Partial Public Class TabEval
 
 #Region "Input Setting File"
 
-    ''' <summary>
-    ''' Millisecond tick count from winmm, used to time the wait between passes.
-    ''' </summary>
 
 
 #End Region

@@ -224,11 +224,6 @@ Partial Public Class TabEval
     ''' </summary>
     Dim emergencyStopFlag As Boolean = False                        '緊急停止フラグ
 
-    ''' <summary>
-    ''' timeGetTime returns the number of milliseconds since Windows started. The count wraps to
-    ''' zero after 2^32 ms (about 49.7 days), so elapsed time should be measured as the difference
-    ''' between two readings, not as an absolute value.
-    ''' </summary>
 
 
 

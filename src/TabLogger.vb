@@ -6,10 +6,6 @@
 ''' </summary>
 Public Class TabLogger
 
-    ''' <summary>
-    ''' Milliseconds since Windows started. Every elapsed and interval time in this class is the
-    ''' difference of two of these readings.
-    ''' </summary>
 
     Private stopFlag As Boolean = True
     ''' <summary>
