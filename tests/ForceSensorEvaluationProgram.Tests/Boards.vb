@@ -12,6 +12,11 @@ Friend Module Boards
     Public ReadOnly Force As Double() = Environment.GetEnvironmentVariable("BOARD_FORCE").Split(","c).
         Select(Function(v) Double.Parse(v, CultureInfo.InvariantCulture)).ToArray()
 
+    ''' <summary>The raw value the chips give for axis: N * 1000, Nm * 100000.</summary>
+    Public Function Raw(axis As Integer) As Integer
+        Return CInt(Math.Round(Force(axis) * If(axis < 3, 1000, 100000)))
+    End Function
+
     Private nextTty As Integer = CInt(Environment.GetEnvironmentVariable("BOARD_TTY_NEXT"))
 
     ''' <summary>

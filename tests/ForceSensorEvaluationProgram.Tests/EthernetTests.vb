@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports System.Reflection
 
 ''' <summary>Form_Ethernet against the UDP board stand-in on 127.0.0.1:$BOARD_UDP_PORT.</summary>

@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports System.Globalization
 
 ''' <summary>MainForm's own jobs (COM Set, protocol, slave addresses, rails, tabs, closing) and its Demo tab.</summary>

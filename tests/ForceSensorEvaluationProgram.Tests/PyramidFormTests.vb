@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports System.Globalization
 Imports Res = ForceSensor_EvaluationProgram.My.Resources.Resources
 
@@ -72,10 +71,6 @@ Public Class PyramidFormTests
         End Using
     End Function
 
-    Private Shared Function Centre(img As Image) As Color
-        Return DirectCast(img, Bitmap).GetPixel(img.Width \ 2, img.Height \ 2)
-    End Function
-
     <Fact>
     Public Sub DemoButtonIsEnabledByConnectingAndOpensTheViewOnTheHandedOverPort()
         Directory.CreateDirectory(Path.Combine(Ui.TempDir(), "Settings"))
@@ -125,11 +120,11 @@ Public Class PyramidFormTests
                         Assert.False(p.btnInit.Enabled)
                         Assert.Empty(Ui.Run(Sub() p.btnPower.PerformClick()))
                         Assert.True(p.btnInit.Enabled)
-                        Assert.Equal(Centre(Res.yellow_on), Centre(p.pbxVDD12.Image))
-                        Assert.Equal(Centre(Res.yellow_on), Centre(p.pbxVDD45.Image))
+                        Assert.Equal(Ui.Lamp(Res.yellow_on), Ui.Lamp(p.pbxVDD12.Image))
+                        Assert.Equal(Ui.Lamp(Res.yellow_on), Ui.Lamp(p.pbxVDD45.Image))
                         Ui.Run(Sub() p.btnPower.PerformClick())
                         Assert.False(p.btnInit.Enabled)
-                        Assert.Equal(Centre(Res.light_off), Centre(p.pbxVDD12.Image))
+                        Assert.Equal(Ui.Lamp(Res.light_off), Ui.Lamp(p.pbxVDD12.Image))
                     End Sub)
     End Sub
 

@@ -31,7 +31,7 @@ Public Class TabCmdTests
 
     ''' <summary>A lamp is lit when it shows Light_on's colour.</summary>
     Private Shared Function Lit(pb As PictureBox) As Boolean
-        Return CType(pb.Image, Drawing.Bitmap).GetPixel(8, 8) = Resources.Light_on.GetPixel(8, 8)
+        Return Ui.Lamp(pb.Image) = Ui.Lamp(Resources.Light_on)
     End Function
 
     <Theory>
@@ -96,8 +96,7 @@ Public Class TabCmdTests
                        Assert.Empty(Click(cmd.BtnActiveset))
                        result.SelectedIndex = 0
                        Assert.Empty(Click(cmd.BtnResultRead))
-                       ' Raw result: N * 1000 for forces, Nm * 100000 for moments.
-                       Assert.Equal(String.Concat(Boards.Force.Select(Function(v, i) CInt(Math.Round(v * If(i < 3, 1000, 100000))) & ", ")),
+                       Assert.Equal(String.Concat(Enumerable.Range(0, 6).Select(Function(i) Boards.Raw(i) & ", ")),
                                     cmd.TxbResult.Text)
                        cmd.cbxSelectAfe.SelectedIndex = 4
                        result.SelectedIndex = 1

@@ -66,11 +66,6 @@ Public Class TabEvalTests
         Return lines.Select(Function(l) l.Split(","c)).Where(Function(c) c.Length > 7 AndAlso c(1) = "test_Eval").ToArray()
     End Function
 
-    ''' <summary>The stand-in's raw value of an axis: N * 1000, Nm * 100000.</summary>
-    Private Shared Function Raw(axis As Integer) As Integer
-        Return CInt(Math.Round(Boards.Force(axis) * If(axis < 3, 1000, 100000)))
-    End Function
-
     ''' <summary>The log's physical-result group (third ,,-separated group) of a row.</summary>
     Private Shared Function PhysicalResults(row As String()) As Integer()
         Dim log = String.Join(",", row.Skip(7))
@@ -138,7 +133,7 @@ Public Class TabEvalTests
                 ' step 0 at 30 C, step 1 at -8 C, read by the meter in the chamber
                 Dim target = If(row(0) = "0", 30.0, -8.0)
                 Assert.InRange(Double.Parse(row(3), CultureInfo.InvariantCulture), target - 0.2, target + 0.2)
-                Assert.All(PhysicalResults(row), Sub(v) Assert.Equal(Raw(CInt(row(5))), v))
+                Assert.All(PhysicalResults(row), Sub(v) Assert.Equal(Boards.Raw(CInt(row(5))), v))
             Next
             Assert.Equal({"0", "1"}, r.Select(Function(x) x(0)).Distinct().ToArray())
             Assert.True(ev.TempCycleMeasureStart.Enabled)
@@ -162,7 +157,7 @@ Public Class TabEvalTests
             Assert.Equal(12, r.Length)
             Assert.All(r, Sub(row)
                               Assert.Equal({"0", "-", "0"}, {row(0), row(3), row(4)})
-                              Assert.All(PhysicalResults(row), Sub(v) Assert.Equal(Raw(CInt(row(5))), v))
+                              Assert.All(PhysicalResults(row), Sub(v) Assert.Equal(Boards.Raw(CInt(row(5))), v))
                           End Sub)
         Finally
             If f IsNot Nothing Then Boards.CloseMainForm(f)

@@ -1,4 +1,3 @@
-Imports System.Drawing
 
 ''' <summary>
 ''' MainForm's "NVM Write" tab (TabNVMWrite) against the serial I2C board stand-in, whose six AFE

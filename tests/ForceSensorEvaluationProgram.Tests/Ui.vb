@@ -49,6 +49,11 @@ Friend Module Ui
         Return True
     End Function
 
+    ''' <summary>The colour a lamp shows: the centre pixel of its image.</summary>
+    Public Function Lamp(image As Image) As Color
+        Return DirectCast(image, Bitmap).GetPixel(image.Width \ 2, image.Height \ 2)
+    End Function
+
     ''' <summary>A new empty folder, made the working folder, where the program keeps Settings and UserData.</summary>
     Public Function TempDir() As String
         Dim d = Path.Combine(Path.GetTempPath(), "fsep-" & Guid.NewGuid().ToString("N"))
