@@ -259,7 +259,7 @@ Public Class Agilent34401A
     End Property
 
     Private Overloads Function GetAutoZero() As String
-        Return GetAutoZero("ZERO;AUTO?")
+        Return GetAutoZero("ZERO:AUTO?")
     End Function
     Private Overloads Sub SetAutoZero(ByVal value As String)
         Call SetAutoZero("ZERO:AUTO ", value)
