@@ -339,10 +339,10 @@ Public Class Commander
             temp = CLng(temp * &H100&)
             temp = CLng(temp + RxData(5))
 
-            ' Values strictly above &H8000000 are lowered by &H10000000. Example: 0F FF FF FE =
+            ' Values of &H8000000 or above are lowered by &H10000000. Example: 0F FF FF FE =
             ' 268435454 becomes -2. CInt throws OverflowException if the result is outside Integer
             ' range.
-            If temp > &H8000000 Then
+            If temp >= &H8000000 Then
                 temp = CLng(temp - &H10000000&)
             End If
             ReadMACRAM = CInt(temp)
