@@ -58,11 +58,12 @@ Public MustInherit Class Communication
             Dim logLineNo As Integer = logFileStr.Length
             If logLineNo >= LOG_LINE_MAX Then
                 Dim logStrAry(LOG_LINE_MAX - 1) As String
+                Dim lineOffset As Integer = logLineNo - LOG_LINE_MAX
                 For i = 0 To logLineNo
-                    If i > 0 And i < logLineNo Then
-                        logStrAry(i - 1) = logFileStr(i)
+                    If i > lineOffset And i < logLineNo Then
+                        logStrAry(i - 1 - lineOffset) = logFileStr(i)
                     ElseIf i = logLineNo Then
-                        logStrAry(i - 1) = logStr
+                        logStrAry(i - 1 - lineOffset) = logStr
                     End If
                 Next
 
