@@ -151,9 +151,15 @@ Partial Public Class Form_Ethernet
     End Sub
 
     ''' <summary>
-    ''' Only the local socket is closed; nothing is sent to the board.
+    ''' Only the local socket is closed; nothing is sent to the board. While the worker runs, it
+    ''' is handed state 4 instead, which resets the board and stops it; a second press then frees.
     ''' </summary>
     Private Sub btnFree_Click(sender As System.Object, e As System.EventArgs) Handles btnFree.Click
+
+        If (BackgroundWorker1.IsBusy) Then
+            stateOfMeasurement = 4
+            Exit Sub
+        End If
 
         If udpClient IsNot Nothing Then
 
@@ -164,6 +170,10 @@ Partial Public Class Form_Ethernet
 
         TSSL_HWVersion.Text = "Hardware Version : x.x"
         TSSL_FWVersion.Text = "Firmware Version : x.x.x.x"
+
+        initFlag = False
+        btnInit.BackColor = SystemColors.Control
+        btnInit.UseVisualStyleBackColor = True
 
         btnBind.Enabled = True
         btnFree.Enabled = False

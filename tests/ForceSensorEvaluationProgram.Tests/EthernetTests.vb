@@ -234,4 +234,18 @@ Public Class EthernetTests
         Assert.Equal("Response Data: 00 00 00 00 01 00", form.TSSL_message.Text)
     End Sub
 
+    <Fact>
+    Public Sub FreeWhileMeasuringResetsTheBoardAndASecondFreeLetsInitBootAgain()
+        Measure()
+        form.btnFree.PerformClick()
+        Assert.True(Ui.WaitFor(Function() Not form.BackgroundWorker1.IsBusy))
+        Assert.NotEqual(Color.GreenYellow, form.btnInit.BackColor)
+        form.btnFree.PerformClick()
+        Bind()
+        SelectSensors(1)
+        form.btnInit.PerformClick()
+        Assert.Equal("OK", form.TSSL_message.Text)
+        Assert.True(form.BackgroundWorker1.IsBusy)
+    End Sub
+
 End Class
