@@ -92,13 +92,15 @@ Partial Public Class Form_Ethernet
         End If
 
 
-        ' An unparsable height falls back to fyRangeDefault. A parsed value is used as entered,
-        ' with no range check.
+        ' An unparsable, zero or negative height falls back to fyRangeDefault.
         Try
             yWidth = CType(tbxYFwidth.Text, Double)
         Catch ex As Exception
             yWidth = fyRangeDefault
         End Try
+        If yWidth <= 0 Then
+            yWidth = fyRangeDefault
+        End If
         ' The box is written back even when parsing succeeded, so it always shows the height in
         ' use.
         tbxYFwidth.Text = yWidth
@@ -292,13 +294,16 @@ Partial Public Class Form_Ethernet
             End If
 
         End If
-        ' An unparsable height falls back to myRangeDefault. It is written back to the box, with
-        ' no range check on a parsed value.
+        ' An unparsable, zero or negative height falls back to myRangeDefault. It is written back
+        ' to the box.
         Try
             yMWwidth = CType(tbxYMwidth.Text, Double)
         Catch ex As Exception
             yMWwidth = myRangeDefault
         End Try
+        If yMWwidth <= 0 Then
+            yMWwidth = myRangeDefault
+        End If
         tbxYMwidth.Text = yMWwidth
 
         ' The range is centred on MxMyMzValueRangeCenter and applied to all five moment plots
@@ -459,13 +464,16 @@ Partial Public Class Form_Ethernet
             ps2dFxFyFz5.XAxis1.WorldMax = xWidth
         End If
 
-        ' An unparsable height falls back to fyRangeDefault and is echoed back to the box, as in
-        ' drawFxFyFz.
+        ' An unparsable, zero or negative height falls back to fyRangeDefault and is echoed back
+        ' to the box, as in drawFxFyFz.
         Try
             yFwidth = CType(tbxYFwidth.Text, Double)
         Catch ex As Exception
             yFwidth = fyRangeDefault
         End Try
+        If yFwidth <= 0 Then
+            yFwidth = fyRangeDefault
+        End If
         tbxYFwidth.Text = yFwidth
 
         ps2dFxFyFz1.YAxis1.WorldMin = FxFyFzValueRangeCenter - (yFwidth / 2)

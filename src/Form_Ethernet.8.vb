@@ -43,12 +43,14 @@ Partial Public Class Form_Ethernet
         End If
 
         Try
-            ' Only unparseable text falls back to myRangeDefault; no range check is applied to the
-            ' Y width.
+            ' Unparseable text, zero or a negative Y width falls back to myRangeDefault.
             ywidth = tbxYMwidth.Text
         Catch ex As Exception
             ywidth = myRangeDefault
         End Try
+        If ywidth <= 0 Then
+            ywidth = myRangeDefault
+        End If
         tbxYMwidth.Text = ywidth
         ' The Y range is centred on MxMyMzValueRangeCenter: centre 0 and width 4 gives -2 to 2.
         ps2dMxMyMz1.YAxis1.WorldMin = MxMyMzValueRangeCenter - ywidth / 2 : ps2dMxMyMz1.YAxis1.WorldMax = MxMyMzValueRangeCenter + ywidth / 2
