@@ -322,14 +322,18 @@ Public Class LoggerForm
         strWhriteData = "Y," & Me.Height.ToString(cultureInvariant)
         sw.WriteLine(strWhriteData)
 
-        ' The saved values come from the text boxes as they are now, converted implicitly. The
-        ' lines keep the order and count that Load expects.
-        backupIntervalTime = tbxInterval.Text
-        backupRestartCycle = tbxRestartCycles.Text
-        backupmeasureCycle = tbxMeasuringCycles.Text
-        backupTimeRange = tbxXwidth.Text
-        backupForceRange = tbxYFwidth.Text
-        backupMomentRange = tbxYMwidth.Text
+        ' The saved values come from the text boxes as they are now, converted implicitly; a box
+        ' that does not convert keeps the value loaded or saved before. The lines keep the order
+        ' and count that Load expects.
+        Try
+            backupIntervalTime = tbxInterval.Text
+            backupRestartCycle = tbxRestartCycles.Text
+            backupmeasureCycle = tbxMeasuringCycles.Text
+            backupTimeRange = tbxXwidth.Text
+            backupForceRange = tbxYFwidth.Text
+            backupMomentRange = tbxYMwidth.Text
+        Catch ex As Exception
+        End Try
         strWhriteData = "Interval," & backupIntervalTime.ToString(cultureInvariant)
         sw.WriteLine(strWhriteData)
         strWhriteData = "Restart," & backupRestartCycle.ToString(cultureInvariant)
@@ -508,6 +512,10 @@ Public Class LoggerForm
             numberOfMeasuringCycles = 3600000
             tbxMeasuringCycles.Text = numberOfMeasuringCycles
         End Try
+        If numberOfMeasuringCycles < 1 Then
+            numberOfMeasuringCycles = 3600000
+            tbxMeasuringCycles.Text = numberOfMeasuringCycles
+        End If
 
         Try
             ' The limit in seconds is the interval in ms times 10000, divided by 1000, which is
@@ -644,7 +652,7 @@ Public Class LoggerForm
         uDateTime = DateTime.Now
         ' The file name comes from the save time. The UserData folder under the start directory
         ' must already exist, since StreamWriter does not create folders.
-        writeDataFile = strCurrentDir & "\UserData\log" & uDateTime.ToString("yyyyMMddhhmmss") & ".txt"
+        writeDataFile = strCurrentDir & "\UserData\log" & uDateTime.ToString("yyyyMMddHHmmss") & ".txt"
         enc = System.Text.Encoding.GetEncoding("Shift_JIS")
         sw = New System.IO.StreamWriter(writeDataFile, False, enc)
 
@@ -978,12 +986,15 @@ Public Class LoggerForm
         strWriteData = "Y," & Me.Height.ToString(cultureInvariant)
         sw.WriteLine(strWriteData)
 
-        backupIntervalTime = tbxInterval.Text
-        backupRestartCycle = tbxRestartCycles.Text
-        backupmeasureCycle = tbxMeasuringCycles.Text
-        backupTimeRange = tbxXwidth.Text
-        backupForceRange = tbxYFwidth.Text
-        backupMomentRange = tbxYMwidth.Text
+        Try
+            backupIntervalTime = tbxInterval.Text
+            backupRestartCycle = tbxRestartCycles.Text
+            backupmeasureCycle = tbxMeasuringCycles.Text
+            backupTimeRange = tbxXwidth.Text
+            backupForceRange = tbxYFwidth.Text
+            backupMomentRange = tbxYMwidth.Text
+        Catch ex As Exception
+        End Try
         strWriteData = "Interval," & backupIntervalTime.ToString(cultureInvariant)
         sw.WriteLine(strWriteData)
         strWriteData = "Restart," & backupRestartCycle.ToString(cultureInvariant)
@@ -1101,14 +1112,13 @@ Public Class LoggerForm
 
         Dim flg As Integer = 0
 
-        For i As Integer = 0 To firmware_version.Length - 2
-            ' A match returns at once, so the power-off and button enabling below run only when no
-            ' entry matched.
-            If (readVersion = firmware_version(i)) Then Exit Sub
+        For i As Integer = 0 To firmware_version.Length - 1
+            ' A match only leaves the loop, and the power-off and button enabling below go on.
+            If (readVersion = firmware_version(i)) Then Exit For
             flg += 1
         Next
 
-        If (flg = firmware_version.Length) Then
+        If (flg = firmware_version.Length) AndAlso readVersion <> firmware_version2 Then
             MessageBox.Show("Firmware Version Mismatch! You cannot use this application." + Environment.NewLine +
                             arg.tssApplicationVersion.Text + Environment.NewLine +
                             arg.tssFirmwareVersion.Text)
@@ -1163,7 +1173,7 @@ Public Class LoggerForm
 
         Dim receiveData(16) As Byte        '受信データバッファ
 
-        btnInit.Enabled = True
+        btnInit.Enabled = False
 
         ' シリアルポートをアクティベート用にクローズ
         main.mcuController.Close()
@@ -1231,13 +1241,13 @@ Public Class LoggerForm
 
         Dim flg As Integer = 0
 
-        For i As Integer = 0 To firmware_version.Length - 2
+        For i As Integer = 0 To firmware_version.Length - 1
             ' Here a match only leaves the loop, and setup goes on.
             If (readVersion = firmware_version(i)) Then Exit For
             flg += 1
         Next
 
-        If (flg = firmware_version.Length) Then
+        If (flg = firmware_version.Length) AndAlso readVersion <> firmware_version2 Then
             MessageBox.Show("Firmware Version Mismatch! You cannot use this application." & Environment.NewLine &
                             tssApplicationVersion.Text & Environment.NewLine &
                             tssFirmwareVersion.Text)
@@ -1266,6 +1276,7 @@ Public Class LoggerForm
         ' Set only after the board and firmware checks passed. SetComport hands it on to the next
         ' form.
         ComPortFlag = True       ''com接続されたことを記憶
+        btnInit.Enabled = True
         btnSave.Enabled = True
         gbxSeparator.Enabled = True
         btnChangeDemo.Enabled = True

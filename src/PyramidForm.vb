@@ -259,8 +259,11 @@ Public Class PyramidForm
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
         Dim sw As New System.IO.StreamWriter(setFileName, False, enc)
 
-        intervalCycle = tbxInterval.Text
-        restartCycle = tbxRestartTiming.Text
+        Try
+            intervalCycle = tbxInterval.Text
+            restartCycle = tbxRestartTiming.Text
+        Catch ex As Exception
+        End Try
 
         Try
             sw.WriteLine("Interval," + intervalCycle.ToString(cultureInvariant))
@@ -1035,8 +1038,11 @@ Public Class PyramidForm
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
         Dim sw As New System.IO.StreamWriter(setFileName, False, enc)
 
-        intervalCycle = tbxInterval.Text
-        restartCycle = tbxRestartTiming.Text
+        Try
+            intervalCycle = tbxInterval.Text
+            restartCycle = tbxRestartTiming.Text
+        Catch ex As Exception
+        End Try
 
         Try
 
