@@ -310,50 +310,53 @@ Public Class LoggerForm
             vdd45_OFF()
         End If
 
-        '終了時に大きさ情報を保存する
-        '保存書式ファイル取得
-        writeDataFile = strCurrentDir & "\Settings\LoggerSettings.txt"
-        enc = System.Text.Encoding.GetEncoding("Shift_JIS")
-        sw = New System.IO.StreamWriter(writeDataFile, False, enc)
+        ' Without the Settings folder nothing is saved, and the port is still closed below.
+        If System.IO.Directory.Exists(strCurrentDir & "\Settings") Then
+            '終了時に大きさ情報を保存する
+            '保存書式ファイル取得
+            writeDataFile = strCurrentDir & "\Settings\LoggerSettings.txt"
+            enc = System.Text.Encoding.GetEncoding("Shift_JIS")
+            sw = New System.IO.StreamWriter(writeDataFile, False, enc)
 
-        '最後に、1行に文字列を書き込む
-        strWhriteData = "X," & Me.Width.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
-        strWhriteData = "Y," & Me.Height.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
+            '最後に、1行に文字列を書き込む
+            strWhriteData = "X," & Me.Width.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
+            strWhriteData = "Y," & Me.Height.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
 
-        ' The saved values come from the text boxes as they are now, converted implicitly; a box
-        ' that does not convert keeps the value loaded or saved before. The lines keep the order
-        ' and count that Load expects.
-        Try
-            backupIntervalTime = tbxInterval.Text
-            backupRestartCycle = tbxRestartCycles.Text
-            backupmeasureCycle = tbxMeasuringCycles.Text
-            backupTimeRange = tbxXwidth.Text
-            backupForceRange = tbxYFwidth.Text
-            backupMomentRange = tbxYMwidth.Text
-        Catch ex As Exception
-        End Try
-        strWhriteData = "Interval," & backupIntervalTime.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
-        strWhriteData = "Restart," & backupRestartCycle.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
-        strWhriteData = "Measurement," & backupmeasureCycle.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
-        strWhriteData = "XRange," & backupTimeRange.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
-        strWhriteData = "FRange," & backupForceRange.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
-        strWhriteData = "MRange," & backupMomentRange.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
-        strWhriteData = "Separator," & cbxSeparator.SelectedIndex.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
-        strWhriteData = "GraphWidth," & ps2dCompensationFxFyFz.Width.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
-        strWhriteData = "GraphHeight," & ps2dCompensationFxFyFz.Height.ToString(cultureInvariant)
-        sw.WriteLine(strWhriteData)
+            ' The saved values come from the text boxes as they are now, converted implicitly; a box
+            ' that does not convert keeps the value loaded or saved before. The lines keep the order
+            ' and count that Load expects.
+            Try
+                backupIntervalTime = tbxInterval.Text
+                backupRestartCycle = tbxRestartCycles.Text
+                backupmeasureCycle = tbxMeasuringCycles.Text
+                backupTimeRange = tbxXwidth.Text
+                backupForceRange = tbxYFwidth.Text
+                backupMomentRange = tbxYMwidth.Text
+            Catch ex As Exception
+            End Try
+            strWhriteData = "Interval," & backupIntervalTime.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
+            strWhriteData = "Restart," & backupRestartCycle.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
+            strWhriteData = "Measurement," & backupmeasureCycle.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
+            strWhriteData = "XRange," & backupTimeRange.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
+            strWhriteData = "FRange," & backupForceRange.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
+            strWhriteData = "MRange," & backupMomentRange.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
+            strWhriteData = "Separator," & cbxSeparator.SelectedIndex.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
+            strWhriteData = "GraphWidth," & ps2dCompensationFxFyFz.Width.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
+            strWhriteData = "GraphHeight," & ps2dCompensationFxFyFz.Height.ToString(cultureInvariant)
+            sw.WriteLine(strWhriteData)
 
-        sw.Close()
+            sw.Close()
+        End If
 
         ' シリアルポートを閉じる
         main.mcuController.Close()

@@ -259,10 +259,14 @@ Public Class MainForm
         Dim fileName As String = strCurrentDir & "\Settings\MainSettings.txt"
         Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")
         ' This is the same Shift_JIS, two-line format that MainForm_Load reads back.
-        Dim strWriter As New System.IO.StreamWriter(fileName, False, enc)
-        strWriter.WriteLine("X," & Me.Width.ToString(cultureInvariant))
-        strWriter.WriteLine("Y," & Me.Height.ToString(cultureInvariant))
-        strWriter.Close()
+        Try
+            Dim strWriter As New System.IO.StreamWriter(fileName, False, enc)
+            strWriter.WriteLine("X," & Me.Width.ToString(cultureInvariant))
+            strWriter.WriteLine("Y," & Me.Height.ToString(cultureInvariant))
+            strWriter.Close()
+        Catch ex As Exception
+
+        End Try
         Me.Commander.Close()
     End Sub
 
@@ -738,7 +742,7 @@ Public Class MainForm
         Else
             If (index > 0) Then
                 cbxPortName(index).Text = ""
-            Else
+            ElseIf cbxPortName(index).Items.Count > 0 Then
                 cbxPortName(index).SelectedIndex = 0
             End If
         End If

@@ -156,4 +156,12 @@ Public Class MainFormTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ClosingWithoutASettingsFolderStillClosesThePort()
+        Dim f = Boards.OpenMainForm(I2cPort)
+        Directory.Delete(Path.Combine(Utility.strCurrentDir, "Settings"), True)
+        Boards.CloseMainForm(f)
+        Assert.False(f.Commander.IsOpen)
+    End Sub
+
 End Class
