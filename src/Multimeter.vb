@@ -108,7 +108,7 @@ Public MustInherit Class Multimeter
 #Region "MeasureRangeAutoメソッド"
 
     Public Sub SetMeasureRangeAuto(ByVal commandAuto As String)
-        If measureFunctionStatus >= 0 And measureFunctionStatus <= 6 Then
+        If measureFunctionStatusFlag = True Then
             Me.Tx(commandAuto)
             measureRangeStatusFlag = True
         Else
@@ -239,7 +239,7 @@ Public MustInherit Class Multimeter
         Else                          '指定ソースがない場合
             MsgBox("不正なトリガソースが指定されました" & vbCr & vbCr & _
                                     "指定アドレス：" & Me.Address & vbCr & _
-                                    "指定トリガソース：" & triggerSourceList(mode) & vbCr & vbCr, _
+                                    "指定トリガソース：" & mode & vbCr & vbCr, _
                                         MsgBoxStyle.OkOnly, "出力ファンクション指定エラー")
             Me.ErrorFlag = True
 
