@@ -216,11 +216,19 @@ Public Class Serial
             Dim readSize As Integer = RxSize()
             Dim buffer(0 To readSize - 1) As Byte
             '受信バイト配列
-            buffer = Rx(readSize)
+            Dim got As Integer = 0
+            If ErrorFlag = False Then
+                Try
+                    got = SerialPort.Read(buffer, 0, readSize)
+                Catch ex As Exception
+                    Errorflag = True
+                    ErrorContents = ex.Message & " /PortName=" & PortName
+                End Try
+            End If
             If ErrorFlag = False Then
                 '受信データは直ちに受信バッファ（リングバッファ）に格納する
                 SyncLock syncObj
-                    For i As Integer = 0 To readSize - 1
+                    For i As Integer = 0 To got - 1
                         rcvBuf.Enqueue(buffer(i))
                     Next i
                 End SyncLock
