@@ -159,16 +159,22 @@ Public Class TabCalibration
         End If
 
         '温度測定
-        readAdcInMcu(ADJUST_AVE_NUM, TEMPERATURE_OSR, POWER_MODE, _
-                     INPUT_CHANNEL_TEMP, adcOneDevice, average)
+        If readAdcInMcu(ADJUST_AVE_NUM, TEMPERATURE_OSR, POWER_MODE, _
+                     INPUT_CHANNEL_TEMP, adcOneDevice, average) <> 0 Then
+            Me.Enabled = True
+            Return
+        End If
 
         'DataSave
         Call dataSave(testNo, theoryForceType & "_Temp", _
                       theoryTemperature, theoryForce, _
                       average, adcOneDevice)
         'Force測定
-        readAdcInMcu(ADJUST_AVE_NUM, FORCE_OSR, POWER_MODE, _
-                     INPUT_CHANNEL_FORCE, adcOneDevice, average)
+        If readAdcInMcu(ADJUST_AVE_NUM, FORCE_OSR, POWER_MODE, _
+                     INPUT_CHANNEL_FORCE, adcOneDevice, average) <> 0 Then
+            Me.Enabled = True
+            Return
+        End If
 
         'DataSave
         Call dataSave(testNo + 1, theoryForceType & "_Axis", _
@@ -235,7 +241,7 @@ Public Class TabCalibration
                 MessageBox.Show("Read Adc Start Error:" & ret(0) & "-" & ret(2))
             End If
             MainForm.Commander.ClearError()
-            Return 0
+            Return 1
         End If
 
         'Adc start後(chnum * 4 + 128)/(327680 * osr)秒後に値が設定される。
@@ -278,7 +284,7 @@ Public Class TabCalibration
             If ret(0) <> 0 Then
                 MessageBox.Show("Read Adc Error:" & ret(0))
                 MainForm.Commander.ClearError()
-                Return 0
+                Return 1
             End If
 
             'ADC結果読み込み(20bit)
@@ -306,7 +312,7 @@ Public Class TabCalibration
             ave(i) = CInt(ave(i) / measNumber)
         Next
 
-        ' Every path returns 0; failures show only through the message box and ClearError.
+        ' Returns 0 on success and 1 when the start or read command fails.
         Return 0
 
     End Function
