@@ -597,7 +597,7 @@ Partial Public Class TabCmd
         ReDim macValues(times)
         ' Replaces the shared time array.
         ReDim time(times)
-        packchar = "Time,Press"
+        packchar = "Time,Temp,Press,MAC"
         FileDir = Application.StartupPath()
         Call Utilities.WriteTextAdd(FileDir & "\M_ACTIVEData" & tbxFileName.Text & ".txt", packchar)
         For i = 0 To times - 1
