@@ -73,7 +73,8 @@ Public Class TabCoeff
             Dim temp1 As String = dgv_temp.Item(0, row).FormattedValue.ToString()
             Dim temp2 As String = dgv_temp.Item(1, row).FormattedValue.ToString()
             ' Every row is sized to two cells (temperature, AD value) before it is filled.
-            ReDim Preserve temp_data(row_max - 1)(1)
+            ReDim Preserve temp_data(row_max - 1)
+            ReDim Preserve temp_data(row)(1)
 
             If temp1 <> Nothing And temp2 <> Nothing Then
                 temp_data(row)(0) = temp1
@@ -86,8 +87,9 @@ Public Class TabCoeff
         Next
 
         Dim col As Integer
-        For col = 0 To row_max
-            If dgv_temp.Item(col, 0).Value <> Nothing & dgv_temp.Item(col, 1).Value <> Nothing Then
+        For col = 0 To row_max - 1
+            If dgv_temp.Item(0, col).Value <> Nothing And dgv_temp.Item(1, col).Value <> Nothing Then
+                ReDim Preserve temp_data(col)(1)
                 temp_data(col)(0) = dgv_temp.Item(0, col).Value
                 temp_data(col)(1) = dgv_temp.Item(1, col).Value
             End If
@@ -102,10 +104,11 @@ Public Class TabCoeff
         For target_row = 0 To row_max - 1
             Dim target1 As String = dgv_target.Item(0, target_row).FormattedValue.ToString()
             Dim target2 As String = dgv_target.Item(1, target_row).FormattedValue.ToString()
-            ReDim Preserve target_data(temp_id_max)(row_max - 1, 2)
+            ReDim Preserve target_data(temp_id_max)
+            ReDim Preserve target_data(temp_id)(row_max - 1, 2)
             If target1 <> "" And target2 <> "" Then
-                target_data(row)(target_row, 0) = target1
-                target_data(row)(target_row, 1) = target2
+                target_data(temp_id)(target_row, 0) = target1
+                target_data(temp_id)(target_row, 1) = target2
             Else
                 Exit For
             End If
@@ -172,10 +175,12 @@ Public Class TabCoeff
         Dim target As String = dgv_temp.Item(1, row).Value
         Dim row_max As Integer = dgv_target.RowCount
 
-        ' Grows the outer array to the highest step seen so far, then gives that last slot six
+        ' Grows the outer array to the highest step seen so far, then gives every slot six
         ' rows of three columns, so the slot for the step being left always exists.
         ReDim Preserve target_data(temp_id_max)
-        ReDim Preserve target_data(temp_id_max)(row_max - 1, 2)
+        For step_id As Integer = 0 To temp_id_max
+            ReDim Preserve target_data(step_id)(row_max - 1, 2)
+        Next
         Dim target1 As String
         Dim target2 As String
         Dim temp_Str As String
@@ -214,9 +219,9 @@ Public Class TabCoeff
         Else
             row_max = dgv_target.RowCount
             For row = 0 To row_max - 1
-                ' Stored data is loaded back only when a higher step has already been reached;
+                ' Stored data is loaded back only when a slot for this step has already been made;
                 ' otherwise the grid and tb_temp are cleared.
-                If temp_id_max > temp_id Then
+                If temp_id < target_data.Length Then
                     If target_data(temp_id)(row, 0) <> Nothing And target_data(temp_id)(row, 1) <> Nothing Then
                         dgv_target.Item(0, row).Value = target_data(temp_id)(row, 0)
                         dgv_target.Item(1, row).Value = target_data(temp_id)(row, 1)
