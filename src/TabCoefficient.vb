@@ -116,8 +116,8 @@ Public Class TabCoefficient
     ''' </summary>
     Dim nomNum As Byte = 2          ''mode数-1
     ''' <summary>
-    ''' Set by adjustBitshift only when SDBU_Flag is off; otherwise it keeps its last value, which
-    ''' is 0 at start.
+    ''' Set by adjustBitshift only when SDBU_Flag is off, to the best-ranked mode or, when that one
+    ''' is out of range, the first mode in range; otherwise it keeps its last value, 0 at start.
     ''' </summary>
     Dim bestIndex As Integer
     Dim DisplTag() As String
@@ -673,10 +673,10 @@ Public Class TabCoefficient
                     If readLine <> "" Then
                         ReDim Preserve rowData(dataCounter)
                         rowData(dataCounter) = readLine
+                        dataCounter += 1
                     End If
                     loadFileData.Add(readLine)
                     readLine = sr.ReadLine()
-                    dataCounter += 1
                 End While
             End Using
 
@@ -810,9 +810,12 @@ Public Class TabCoefficient
         Dim OrgAdDp As Integer = 134217728
         Dim z As Double
         Dim np As Integer = 0
-        ' Corrected temperatures are divided by 10000 before comparison with the measured values;
-        ' Analyze sizes the temperature shift with the same factor.
-        Dim bai As Integer = 10000
+        ' Corrected temperatures are divided by the factor the temperature fit scaled them by
+        ' before comparison with the measured values.
+        Dim bai As Integer = 1000
+        If MainForm.SDBU_Flag = True Then
+            bai = 1024
+        End If
         Dim bitshift_HMP As Integer = Coeff.bitshift(0)
         Dim bitshift_CIC As Integer = Coeff.bitshift(1)
         Dim bitshift_NEW As Integer = Coeff.bitshift(2)
@@ -1071,7 +1074,7 @@ Public Class TabCoefficient
                         digitMinIdx = k
                     End If
                     If digitMinIdx = digitMaxIdx Then
-                        maxArray(k) = cBitshift
+                        maxArray(j) = cBitshift
                     Else
                         maxArray(j) = Math.Ceiling((digitMin - digitMax) / (digitMinIdx - digitMaxIdx))
                     End If
@@ -1173,7 +1176,7 @@ Public Class TabCoefficient
             ' tie.
             maxIndex = -27
             For i = 0 To 2
-                digitTemp1 = NomData(i).bitshift(1) + NomData(i).bitshift(1)
+                digitTemp1 = NomData(i).bitshift(1) + NomData(i).bitshift(2)
                 If (maxIndex < digitTemp1) Then
                     maxIndex = digitTemp1
                     bestIndex = i
@@ -1206,6 +1209,16 @@ Public Class TabCoefficient
             NomData(modeNo).judge = Coeff.judge
         Next
 
+        ' A best mode whose coefficients are out of range gives way to the first mode in range.
+        If NomData(bestIndex).judge = False Then
+            For modeNo = 0 To 2
+                If NomData(modeNo).judge = True Then
+                    bestIndex = modeNo
+                    Exit For
+                End If
+            Next
+        End If
+
         Return True
 
     End Function
@@ -1213,7 +1226,7 @@ Public Class TabCoefficient
 
     ''' <summary>
     ''' Loads the temperature file and then the phys file through two dialogs, fits all modes and
-    ''' verifies each. The fit reads CalcData, which only btnReadFromTable fills.
+    ''' verifies each. The fit reads CalcData, which is filled here from every loaded point.
     ''' </summary>
     Private Sub btnCalculateCoeff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalculateCoeff.Click
         '1番目のファイルを読み込む
@@ -1229,7 +1242,7 @@ Public Class TabCoefficient
         End If
         tempNumberMes = LoadData.GetLength(0)
         rowNum = LoadData.GetLength(0)
-        colNum = LoadData.Rank
+        colNum = LoadData.GetLength(1)
         If colNum <> 2 Then
             MessageBox.Show("Format is wrong.")
             Exit Sub
@@ -1278,7 +1291,15 @@ Public Class TabCoefficient
 
         ShowPhysData()
 
-        adjustBitshift()
+        CalcData.tempVal = MesData.tempVal.Clone
+        CalcData.tempAd = MesData.tempAd.Clone
+        CalcData.physVal = MesData.physVal.Clone
+        CalcData.physAd = MesData.physAd.Clone
+        physNumberCalc = MesData.physVal.GetLength(1)
+
+        If adjustBitshift() = False Then
+            Exit Sub
+        End If
 
         redimResultData()
 
@@ -1322,7 +1343,7 @@ Public Class TabCoefficient
         ' With six or more temperature columns, SelectData overwrites the first five display
         ' columns with the temperatures listed in ArraySelect.
         If dataNumPhy >= 6 Then
-            SelectData(0)
+            SelectData(setnum)
         End If
 
         '内部配列に収まったデータをグラフに移して描画する
@@ -1533,23 +1554,23 @@ Public Class TabCoefficient
     End Sub
 
     ''' <summary>
-    ''' Copies temperature column tempNo into display column cotain. Values are read from Result(0);
-    ''' setnum only sets the loop length.
+    ''' Copies temperature column tempNo of Result(setnum) into display column cotain.
     ''' </summary>
     Private Sub copyData(ByVal setnum, ByVal tempNo, ByVal cotain)
         Dim ptn As Integer
         For ptn = 0 To Result(setnum).Correctedphys.GetLength(0) - 1
             DisplData.mesTemp(cotain) = MesData.tempVal(tempNo)
-            DisplData.Correctedphys(ptn, cotain) = Result(0).Correctedphys(ptn, tempNo)
-            DisplData.Correctedtemp(cotain) = Result(0).Correctedtemp(tempNo)
-            DisplData.deltaPhys(ptn, cotain) = Result(0).deltaPhys(ptn, tempNo)
-            DisplData.deltaTemp(cotain) = Result(0).deltaTemp(tempNo)
-            DisplData.stdev(cotain) = Result(0).stdev(tempNo)
+            DisplData.Correctedphys(ptn, cotain) = Result(setnum).Correctedphys(ptn, tempNo)
+            DisplData.Correctedtemp(cotain) = Result(setnum).Correctedtemp(tempNo)
+            DisplData.deltaPhys(ptn, cotain) = Result(setnum).deltaPhys(ptn, tempNo)
+            DisplData.deltaTemp(cotain) = Result(setnum).deltaTemp(tempNo)
+            DisplData.stdev(cotain) = Result(setnum).stdev(tempNo)
         Next
     End Sub
 
     ''' <summary>
-    ''' Fills display columns 0 to 4 from the temperatures named in ArraySelect, reading Result(0).
+    ''' Fills display columns 0 to 4 from the temperatures named in ArraySelect, reading
+    ''' Result(setnum).
     ''' </summary>
     Private Sub SelectData(ByVal setnum)
         Dim dataCo As Integer
@@ -1557,11 +1578,11 @@ Public Class TabCoefficient
             Dim tempNo As Integer = ArraySelect(dataCo)
             Dim ptn As Integer = 0
             For ptn = 0 To Result(setnum).Correctedphys.GetLength(0) - 1
-                DisplData.Correctedphys(ptn, dataCo) = Result(0).Correctedphys(ptn, tempNo)
-                DisplData.Correctedtemp(dataCo) = Result(0).Correctedtemp(tempNo)
-                DisplData.deltaPhys(ptn, dataCo) = Result(0).deltaPhys(ptn, tempNo)
-                DisplData.deltaTemp(dataCo) = Result(0).deltaTemp(tempNo)
-                DisplData.stdev(dataCo) = Result(0).stdev(tempNo)
+                DisplData.Correctedphys(ptn, dataCo) = Result(setnum).Correctedphys(ptn, tempNo)
+                DisplData.Correctedtemp(dataCo) = Result(setnum).Correctedtemp(tempNo)
+                DisplData.deltaPhys(ptn, dataCo) = Result(setnum).deltaPhys(ptn, tempNo)
+                DisplData.deltaTemp(dataCo) = Result(setnum).deltaTemp(tempNo)
+                DisplData.stdev(dataCo) = Result(setnum).stdev(tempNo)
             Next
         Next
     End Sub
@@ -1646,8 +1667,8 @@ Public Class TabCoefficient
         ' - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -Pickupすべきデータのindexを記録
         Dim i, j As Integer
         Dim indexFromChoose(4) As Integer
-        Dim comBoxNum As Integer = Result(0).Correctedtemp.Length
-        Dim physDataNum As Integer = Result(0).Correctedphys.GetLength(0)
+        Dim comBoxNum As Integer = Result(bestIndex).Correctedtemp.Length
+        Dim physDataNum As Integer = Result(bestIndex).Correctedphys.GetLength(0)
         Dim LoadNum As Integer = 5
         For i = 0 To 4
             For j = 0 To comBoxNum - 1
@@ -1675,7 +1696,7 @@ searchEnd:
 
         ' - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - 選択されたデータを表示データに写す
         For i = 0 To LoadNum - 1
-            copyData(0, indexFromChoose(i), i)
+            copyData(bestIndex, indexFromChoose(i), i)
         Next
 
         i = 0
@@ -1687,8 +1708,8 @@ searchEnd:
 
     ''' <summary>
     ''' Resizes both input tables to the typed counts, at most 100 each. A non-empty table is
-    ''' cleared only after the user answers Yes; No keeps that table and its MesData arrays. The
-    ''' count fields change in either case.
+    ''' cleared only after the user answers Yes; No keeps that table, its MesData arrays and its
+    ''' count.
     ''' </summary>
     Private Sub btnSetDataNum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetDataNum.Click
         Dim DtaTemp(1) As String
@@ -1742,6 +1763,8 @@ searchEnd:
             For k = 0 To tempNumberMes - 1
                 MesData.tempCalcFlag(k) = True
             Next
+        Else
+            tempNumberMes = dgvTemp.RowCount
         End If
         ' 入ってた値をクリアしても良いか確認
         stopFlag = False '既存の表を残す場合にtrue
@@ -1789,6 +1812,8 @@ searchEnd:
                     MesData.physCalcFlag(l) = True
                 Next
             Next
+        Else
+            physNumberMes = dgvPhys.RowCount
         End If
 
 
@@ -2047,8 +2072,8 @@ searchEnd:
         i = 0
         Coeff.judge = False
 
-        ' Result is filled in order of modes with judge True, so Result(i) need not be mode i;
-        ' nomnum records the mode.
+        ' Result(n) holds mode n; a mode with judge False keeps its empty entry. nomnum records
+        ' the mode.
         For tempSetNum = 0 To 2
             If NomData(tempSetNum).judge = True Then
                 Coeff.physCoeff = NomData(tempSetNum).physCoeff.Clone()
@@ -2057,8 +2082,8 @@ searchEnd:
                 Coeff.physbit = NomData(tempSetNum).physbit.Clone()
                 Coeff.judge = True
 
-                Verify(i)
-                Result(i).nomnum = tempSetNum
+                Verify(tempSetNum)
+                Result(tempSetNum).nomnum = tempSetNum
                 i += 1
             End If
         Next
@@ -2369,7 +2394,7 @@ searchEnd:
     ''' <summary>
     ''' Builds sequence lines as description, hex code and flag, in execution order, in a 64-line
     ''' buffer that is trimmed at the end. The shift lines use bestIndex's shifts, written as "A"
-    ''' plus the hex shift when positive, otherwise "9" plus the hex.
+    ''' plus the hex shift when positive, otherwise "9" plus the hex of its size.
     ''' </summary>
     Private Function CreateSequenceData() As String()
 
@@ -2403,7 +2428,7 @@ searchEnd:
         If NomData(bestIndex).bitshift(2) > 0 Then
             bitshiftNum = "Left  " & NomData(bestIndex).bitshift(2) & "bit Shift,A" & Hex(NomData(bestIndex).bitshift(2)) & ",1"
         Else
-            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(2) & "bit Shift,9" & Hex(NomData(bestIndex).bitshift(2)) & ",1"
+            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(2) & "bit Shift,9" & Hex(-NomData(bestIndex).bitshift(2)) & ",1"
         End If
         wavecode(i) = bitshiftNum
         i += 1
@@ -2442,10 +2467,10 @@ searchEnd:
         i += 1
         wavecode(i) = "DIS COM0 & Mux HiZ,32,1"
         i += 1
-        If Coeff.bitshift(1) > 0 Then
+        If NomData(bestIndex).bitshift(1) > 0 Then
             bitshiftNum = "Left  " & NomData(bestIndex).bitshift(1) & "bit Shift,A" & Hex(NomData(bestIndex).bitshift(1)) & ",1"
         Else
-            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(1) & "bit Shift,9" & Hex(NomData(bestIndex).bitshift(1)) & ",1"
+            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(1) & "bit Shift,9" & Hex(-NomData(bestIndex).bitshift(1)) & ",1"
         End If
         wavecode(i) = bitshiftNum
         i += 1
@@ -2519,7 +2544,7 @@ searchEnd:
         If NomData(bestIndex).bitshift(2) > 0 Then
             bitshiftNum = "Left  " & NomData(bestIndex).bitshift(2) & "bit Shift,A" & Hex(NomData(bestIndex).bitshift(2)) & ",1"
         Else
-            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(2) & "bit Shift,9" & Hex(NomData(bestIndex).bitshift(2)) & ",1"
+            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(2) & "bit Shift,9" & Hex(-NomData(bestIndex).bitshift(2)) & ",1"
         End If
         wavecode(i) = bitshiftNum
         i += 1
@@ -2545,10 +2570,10 @@ searchEnd:
         wavecode(i) = "EN DSM & Wait for Conversion,18,1"
         i += 1
 
-        If Coeff.bitshift(1) > 0 Then
+        If NomData(bestIndex).bitshift(1) > 0 Then
             bitshiftNum = "Left  " & NomData(bestIndex).bitshift(1) & "bit Shift,A" & Hex(NomData(bestIndex).bitshift(1)) & ",1"
         Else
-            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(1) & "bit Shift,9" & Hex(NomData(bestIndex).bitshift(1)) & ",1"
+            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(1) & "bit Shift,9" & Hex(-NomData(bestIndex).bitshift(1)) & ",1"
         End If
         wavecode(i) = bitshiftNum
         i += 1
@@ -2573,10 +2598,10 @@ searchEnd:
         wavecode(i) = "Wait Until FIR/CIC Finished,4B,1"
         i += 1
 
-        If Coeff.bitshift(1) > 0 Then
+        If NomData(bestIndex).bitshift(1) > 0 Then
             bitshiftNum = "Left  " & NomData(bestIndex).bitshift(1) & "bit Shift,A" & Hex(NomData(bestIndex).bitshift(1)) & ",1"
         Else
-            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(1) & "bit Shift,9" & Hex(NomData(bestIndex).bitshift(1)) & ",1"
+            bitshiftNum = "Right  " & NomData(bestIndex).bitshift(1) & "bit Shift,9" & Hex(-NomData(bestIndex).bitshift(1)) & ",1"
         End If
         wavecode(i) = bitshiftNum
         i += 1
@@ -2664,6 +2689,9 @@ searchEnd:
     ''' Records the table and cell on each selection change, so btnGetADValue knows where to write.
     ''' </summary>
     Private Sub selectdgvPhys() Handles dgvPhys.SelectionChanged
+        If dgvPhys.CurrentCell Is Nothing Then
+            Exit Sub
+        End If
         selectedDgvName = "dgvPhys"
         ' 選択時、操作用
         selectedCell(0) = dgvPhys.CurrentCell.RowIndex
@@ -2672,6 +2700,9 @@ searchEnd:
 
     Private Sub selectdgvTemp() Handles dgvTemp.SelectionChanged
 
+        If dgvTemp.CurrentCell Is Nothing Then
+            Exit Sub
+        End If
         selectedDgvName = "dgvTemp"
         ' 選択時、操作用
         selectedCell(0) = dgvTemp.CurrentCell.RowIndex
