@@ -56,7 +56,7 @@ Public Class TabDebug
                 loopCount = Val(Mid(Me.tbxCommand.Lines(i), 8))
                 loopStart = i
             ElseIf InStr(Me.tbxCommand.Lines(i), "LOOPEND") = 1 Then
-                loopCount = loopCount - 1
+                If loopCount > 0 Then loopCount = loopCount - 1
                 If loopCount > 0 Then
                     ' Jumping back to the LOOPNUM line means Next resumes on the line after it, so
                     ' the count is not read again. Only one loop level is kept: an inner LOOPNUM
@@ -87,7 +87,7 @@ Public Class TabDebug
                     loopCount = Val(Mid(Me.tbxCommand.Lines(i), 8))
                     loopStart = i
                 ElseIf InStr(Me.tbxCommand.Lines(i), "LOOPEND") = 1 Then
-                    loopCount = loopCount - 1
+                    If loopCount > 0 Then loopCount = loopCount - 1
                     If loopCount > 0 Then
                         i = loopStart
                     End If
@@ -112,14 +112,21 @@ Public Class TabDebug
                     ' Bytes after "SPI" and "R"/"W" only: "SPI R 80 02" has 4 tokens and gives
                     ' {&H80, &H02}.
                     Dim Param() As Byte = New Byte(paramCount - 3) {}
+                    Dim badParam As Boolean = False
                     For spicount = 0 To Param.Length - 1
                         ' Bytes are taken by position in the raw split, so tokens must be
                         ' separated by single spaces.
-                        Param(spicount) = Convert.ToByte(params(spicount + 2), 16)
+                        Try
+                            Param(spicount) = Convert.ToByte(params(spicount + 2), 16)
+                        Catch ex As Exception
+                            badParam = True
+                        End Try
                     Next
                     Dim readBuffer() As Byte = New Byte(16) {}
                     Dim returnValue As String = ""
-                    If params(1) = "R" Then
+                    If badParam Then
+                        returnValue = "Illegal Parameter"
+                    ElseIf params(1) = "R" Then
                         ' For a read the last byte is passed on its own and the length leaves it
                         ' out: "SPI R 80 02" passes length 1 and 02.
                         readBuffer = MainForm.Commander.SPIRead(Param.Length - 1, Param, Param(Param.Length - 1))
@@ -144,18 +151,26 @@ Public Class TabDebug
                     params = Me.tbxCommand.Lines(i).Split(" ")
                     ' The first token after "I2C" is the address byte in hex, with read/write in
                     ' its low bit.
-                    Dim addrInt As Byte = Convert.ToByte(params(1), 16)
+                    Dim addrInt As Byte
                     Dim Param() As Byte = New Byte((params.Length - 3)) {}
-                    For i2ccount1 As Integer = 0 To Param.Length - 1
-                        Param(i2ccount1) = Convert.ToByte(params(i2ccount1 + 2), 16)
-                    Next
+                    Dim badParam As Boolean = False
+                    Try
+                        addrInt = Convert.ToByte(params(1), 16)
+                        For i2ccount1 As Integer = 0 To Param.Length - 1
+                            Param(i2ccount1) = Convert.ToByte(params(i2ccount1 + 2), 16)
+                        Next
+                    Catch ex As Exception
+                        badParam = True
+                    End Try
                     Dim readBuffer() As Byte = New Byte(16) {}
                     Dim returnValue As String = ""
 
                     ' Example: &H91 gives nBit 1 (read) and addr &H48.
                     Dim nBit As Byte = addrInt Mod 2
                     Dim addr As Byte = Math.Floor(addrInt / 2)
-                    If nBit = 1 Then 'READ
+                    If badParam Then
+                        returnValue = "Illegal Parameter"
+                    ElseIf nBit = 1 Then 'READ
                         ' A read uses only the first data byte, so at least one byte must follow
                         ' the address.
                         readBuffer = MainForm.Commander.I2CRead(addr, Param(0))
@@ -179,20 +194,30 @@ Public Class TabDebug
                     params = Me.tbxCommand.Lines(i).Split(" ")
                     ' The first token after "TEST" is the test number in hex; the remaining tokens
                     ' are its data bytes.
-                    Dim testInt As Byte = Convert.ToByte(params(1), 16)
+                    Dim testInt As Byte
                     Dim Param() As Byte = New Byte((params.Length - 3)) {}
-                    For testcount1 As Integer = 0 To Param.Length - 1
-                        Param(testcount1) = Convert.ToByte(params(testcount1 + 2), 16)
-                    Next
+                    Dim badParam As Boolean = False
+                    Try
+                        testInt = Convert.ToByte(params(1), 16)
+                        For testcount1 As Integer = 0 To Param.Length - 1
+                            Param(testcount1) = Convert.ToByte(params(testcount1 + 2), 16)
+                        Next
+                    Catch ex As Exception
+                        badParam = True
+                    End Try
                     Dim returnValue() As Byte = New Byte(16) {}
                     Dim returnText As String = ""
 
-                    returnValue = MainForm.Commander.TestCommander(testInt, Param)
-                    For i2ccount1 As Integer = 0 To returnValue.Length - 1
-                        ' Each byte is followed by a space, so the reply line ends with a trailing
-                        ' space.
-                        returnText = returnText & MainForm.Utilities.dec2hex(returnValue(i2ccount1)) & " "
-                    Next
+                    If badParam Then
+                        returnText = "Illegal Parameter"
+                    Else
+                        returnValue = MainForm.Commander.TestCommander(testInt, Param)
+                        For i2ccount1 As Integer = 0 To returnValue.Length - 1
+                            ' Each byte is followed by a space, so the reply line ends with a
+                            ' trailing space.
+                            returnText = returnText & MainForm.Utilities.dec2hex(returnValue(i2ccount1)) & " "
+                        Next
+                    End If
 
                     Me.tbxResult.AppendText("<< " & Me.tbxCommand.Lines(i) & vbNewLine)
                     Me.tbxResult.AppendText(">> " & returnText & vbNewLine)
@@ -416,7 +441,8 @@ Public Class TabDebug
         'ダイアログを表示する
         If fileSelector.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Dir keeps only the file name; loads and saves still join it with the directory box,
-            ' so that box must point to the file's folder.
+            ' so that box is set to the file's folder.
+            Me.tbxFileDirectory.Text = System.IO.Path.GetDirectoryName(fileSelector.FileName)
             Me.tbxFileName.Text = FileSystem.Dir(fileSelector.FileName)
         End If
     End Sub
