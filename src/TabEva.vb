@@ -83,12 +83,12 @@ Public Class TabEva
         Dim stat As Boolean
         Dim ave As Double = 0
 
-        DigitalMultimeter.Initiate()
+        DigitalMultimeter2.Initiate()
         Do
-            stat = DigitalMultimeter.OPC
+            stat = DigitalMultimeter2.OPC
         Loop Until stat = "True"
 
-        Dim temp As Double = DigitalMultimeter.Fetch
+        Dim temp As Double = DigitalMultimeter2.Fetch
 
         tbxR6581res.Text = temp
     End Sub
