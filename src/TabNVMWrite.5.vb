@@ -16,6 +16,7 @@ Partial Public Class TabNVMWrite
             tbUserSettingFileName.Text = System.IO.Path.GetFileName(openFileDialog1.FileName)
             sr = New System.IO.StreamReader(openFileDialog1.FileName, System.Text.Encoding.Default)
             strReadFullText = sr.ReadToEnd()
+            sr.Close()
             ' Rows are split on CRLF only. The column count comes from row 0, and every later row
             ' must have at least that many fields; this includes an empty last row left by a
             ' trailing line break.
@@ -80,6 +81,7 @@ Partial Public Class TabNVMWrite
             Dim strReadFullText As String
 
             strReadFullText = sr.ReadToEnd()
+            sr.Close()
             Rows = Split(strReadFullText, vbCrLf)
             jLine = UBound(Rows)
             ' The entry after the final CRLF is dropped, so the file is expected to end with a
@@ -180,6 +182,7 @@ Partial Public Class TabNVMWrite
             nRow = 16
             nRow = nRow - 1
             strReadFullText = sr.ReadToEnd()
+            sr.Close()
             Rows = Split(strReadFullText, vbCrLf)
             StrFileName = Split(Rows(0), ",")
             nCol = 1
