@@ -110,8 +110,8 @@ Partial Public Class TabNVMWrite
 
     End Sub
     ''' <summary>
-    ''' Returns the program detect value as a string, or "0" when cancelled or when the chip does
-    ''' not reach Idle. devNo is untyped and converted with CByte at each use, so it must hold 0 to
+    ''' Returns the program detect value as a string, "NG" when it can't be found, or "0" when
+    ''' cancelled or when the chip does not reach Idle. devNo is untyped and converted with CByte at each use, so it must hold 0 to
     ''' 255.
     ''' </summary>
     Private Function PDTMainRoutine(ByVal devNo) As String
@@ -210,10 +210,11 @@ Partial Public Class TabNVMWrite
             MessageBox.Show("NG:Program Detect value couldn't be got.")
             ProgramDetectValue = "NG"
             tb_message.Text = "NG"
+        Else
+            '--------End Debug data----------
+            ProgramDetectValue = area2Value
+            tb_message.Text = "Program Detect Test was completed."
         End If
-        '--------End Debug data----------
-        ProgramDetectValue = area2Value
-        tb_message.Text = "Program Detect Test was completed."
 
         '-------------End Main-----------------------------
         MainForm.Commander.ResetSampleAll(CByte(devNo))
@@ -484,19 +485,23 @@ Partial Public Class TabNVMWrite
         MainForm.Commander.ResetSampleAll(devNo)
         MainForm.Commander.Idle()
         setFlag = NVMReadSetting(devNo)
+        If setFlag <> 0 Then
+            MessageBox.Show("NG:MM3609 didn't transit to Idle state.")
+            Return 0
+        End If
 
         '5. Read 00 to 5E 
         pdtoldDA = New Byte(6) {}
         a = 0
         dataread = 0
         ReadFlag = 0
-        pdtoldDA(0) = CByte(dataPDTold(0))
-        nvmorlo = 0
-        c = 1
         ' Each ReadNVMDataTest result is added to ReadFlag, so any nonzero result fails the
-        ' verify. pdtoldDA first holds only the header byte, then is refilled with the five
-        ' written trim bytes for the check at address 2.
+        ' verify. In each bank pdtoldDA first holds only the header byte, then is refilled with
+        ' the five written trim bytes for the check at address 2.
         For areaChoice = 0 To 3
+            pdtoldDA(0) = CByte(dataPDTold(0))
+            nvmorlo = 0
+            c = 1
             dataread = ReadNVMDataTest(devNo, pdtoldDA, CByte(areaChoice), CByte(nvmorlo), CByte(c))
             ReadFlag = ReadFlag + dataread 'error count
             For app = 0 To 4

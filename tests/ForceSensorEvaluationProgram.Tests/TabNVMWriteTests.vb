@@ -163,6 +163,28 @@ Public Class TabNVMWriteTests
     End Sub
 
     <Fact>
+    Public Sub IniWriteOverAWrongHeaderInTheSecondBankFailsTheVerify()
+        Dim f = Boards.OpenMainForm(Boards.NewBoard())
+        Try
+            f.tbcMain.SelectedTab = f.tbcMain.TabPages.Cast(Of TabPage)().First(Function(p) p.Text = "NVM Write")
+            Dim t = f.nvmWrite
+            ' Bank 1's header cell of chip 0 already has bit 0 set, so writing &H80 there gives &H81.
+            Ui.Run(Sub()
+                       f.Commander.TargetSlaveAddress = f.Commander.GetTargetMultiSlaveAddress(0)
+                       f.Commander.SelectNVMArea(0)
+                       f.Commander.WriteNVM(&H80, 1)
+                   End Sub)
+            CheckArea(f)
+            Click(t.btnPdGet)
+            Click(t.btnGetTRIM)
+            Assert.Equal({"NG:There is the possibility that NVM overwrite wrong data.", "Error: NVM initial setting. "},
+                         Click(t.btnWriteInitialSetupValue))
+        Finally
+            Boards.CloseMainForm(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoadingSeqAndCffFilesAndTheUnityBankFillTheTab()
         Dim f = Open()
         Try
