@@ -570,7 +570,13 @@ Partial Public Class TabNVMWrite
 
 
         If tbI2CAddress(devNo).Text = "" Then Exit Sub
-        I2CAddressData = CLng("&H" & tbI2CAddress(devNo).Text)
+        Try
+            I2CAddressData = CLng("&H" & tbI2CAddress(devNo).Text)
+        Catch ex As Exception
+            MessageBox.Show("Plese set I2CAddress from 0 to 7F")
+            tbI2CAddress(devNo).Clear()
+            Exit Sub
+        End Try
 
         If I2CAddressData > &H7F Or I2CAddressData < &H0 Then
             MessageBox.Show("Plese set I2CAddress from 0 to 7F")

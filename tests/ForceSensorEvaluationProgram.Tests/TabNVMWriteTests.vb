@@ -185,6 +185,24 @@ Public Class TabNVMWriteTests
     End Sub
 
     <Fact>
+    Public Sub AnI2CAddressThatIsNotHexIsRefusedWithTheRangeMessage()
+        Dim f = Open()
+        Try
+            Dim t = f.nvmWrite
+            CheckArea(f)
+            Dim boxes = Ui.Run(Sub()
+                                   t.tbI2CAddress_Fx.Focus()
+                                   t.tbI2CAddress_Fx.Text = "zz"
+                                   t.btnPdGet.Focus()
+                               End Sub)
+            Assert.Equal("Plese set I2CAddress from 0 to 7F", Ui.MessageText(boxes.Single()))
+            Assert.Equal("", t.tbI2CAddress_Fx.Text)
+        Finally
+            Boards.CloseMainForm(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoadingSeqAndCffFilesAndTheUnityBankFillTheTab()
         Dim f = Open()
         Try
