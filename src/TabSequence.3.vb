@@ -78,7 +78,7 @@ Partial Public Class TabSequence
             If seqDataIndex < sequenceList.Length Then
                 ' Each sequence line is comma-separated; the first two fields fill columns 2 and
                 ' 3, and column 1 is left blank for the wait flag.
-                Dim splitString() As String = sequenceList(seqDataIndex).Split(",")
+                Dim splitString() As String = (sequenceList(seqDataIndex) & ",").Split(",")
                 If seqDataIndex < 16 Then
                     dgvSequenceList.Rows.Add("0" & Hex(seqDataIndex), "", splitString(0), splitString(1))
                 Else
@@ -283,6 +283,9 @@ Partial Public Class TabSequence
             MessageBox.Show(ex.Message)
         End Try
         GlobalCoefficientList = coeffList
+        If coeffList.Length < 16 Then
+            Exit Sub
+        End If
         '-----change the text because of the text boxes for coefficient change every time.
         tbxPhySensOffsOffset.Text = coeffList(0).Split(",")(1)
         tbxPhySensOffs1stOrder.Text = coeffList(1).Split(",")(1)
@@ -301,7 +304,7 @@ Partial Public Class TabSequence
         tbxInitialVariable2.Text = coeffList(14).Split(",")(1)
         tbxInitialVariable3.Text = coeffList(15).Split(",")(1)
         '-----------------end-----------------------------------------------------
-        If (lineCounter > 16) Then
+        If (coeffList.Length > 17) Then
             Dim strBufferList(1) As String
 
             strBufferList(0) = ""
@@ -389,6 +392,9 @@ Partial Public Class TabSequence
         Dim nextStep As Byte
         Dim selectedColumnIndex As Integer
         Dim selectedRowIndex As Integer = dgvSequenceList.CurrentRow.Index 'get the pointer
+        If selectedRowIndex >= sequenceList.Length Then
+            Exit Sub
+        End If
         selectedColumnIndex = dgvSequenceList.CurrentCell.ColumnIndex
         ' Only the grid selection moves here; nothing is sent to the chip.
         Dim nameList() As String = sequenceList(selectedRowIndex).Split(",")
