@@ -21,6 +21,7 @@ Partial Public Class TabSequence
 
         'Get Current Row Index
         currentRowIndex = dgvSequenceList.CurrentRow.Index
+        If currentRowIndex >= sequenceList.Length Then Return
 
         currentCommand = sequenceList(currentRowIndex)
         ' A command line needs at least three comma-separated fields here, because field 2 is read
@@ -53,6 +54,8 @@ Partial Public Class TabSequence
     Private Sub btnClearSequenceList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClearSequenceList.Click
         Dim i As Integer
 
+        sequenceList = New String() {}
+        GlobalSequenceList = sequenceList
         dgvSequenceList.Rows.Clear()
         sequenceBreakPointCount = 0
 
@@ -113,10 +116,10 @@ Partial Public Class TabSequence
 
             lines = New ArrayList
             Dim count2 As Integer = 0
+            Dim previousSequenceList() As String = sequenceList
             sequenceList = New String() {""}
             Dim sequenceStepCount As Integer = 0
-            ' The process current directory is changed here. The add and insert handlers open
-            ' their files by bare name, which is resolved against the current directory.
+            ' The process current directory is changed here.
             Directory.SetCurrentDirectory(Utility.strCurrentDir & "\UserData")
             Try
                 Using fi As StreamReader = New StreamReader(dlg.FileName, Encoding.GetEncoding("Shift_JIS"))
@@ -125,6 +128,7 @@ Partial Public Class TabSequence
                     ' equal to "".
                     If readData = "" Then
                         MessageBox.Show("The format of " & readFileName & " is wrong.")
+                        sequenceList = previousSequenceList
                         Return
                     End If
                     While Not readData Is Nothing
@@ -144,6 +148,7 @@ Partial Public Class TabSequence
                         If sequenceStepCount > 64 Then
                             MessageBox.Show("The number of sequence command is over the upper limit.")
                             fi.Close()
+                            sequenceList = previousSequenceList
                             Return
                         End If
 
@@ -156,7 +161,8 @@ Partial Public Class TabSequence
                 End Using
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
-
+                sequenceList = previousSequenceList
+                Return
             End Try
             ' Arrays are reference types, so this shares the array rather than copying it. ReDim
             ' Preserve allocates a new array, which is why each handler reassigns it after
@@ -171,7 +177,7 @@ Partial Public Class TabSequence
                 ' kept in the file, so they all start cleared.
                 If i < sequenceList.Length Then
                     Dim currentCommand As String = sequenceList(i)
-                    commandList = currentCommand.Split(",")
+                    commandList = (currentCommand & ",").Split(",")
                     If i < 16 Then
                         dgvSequenceList.Rows.Add("0" & Hex(i), "", commandList(0), commandList(1))
                     Else
@@ -219,9 +225,8 @@ Partial Public Class TabSequence
             additionalSequenceList = New String() {""}
             Dim sequenceStepCount As Integer = 0
             Try
-                ' Only the file name is used, without the folder chosen in the dialog, so the path
-                ' is resolved against the process current directory.
-                Using fi As StreamReader = New StreamReader(readFileName, Encoding.GetEncoding("Shift_JIS"))
+                ' The full path chosen in the dialog is used.
+                Using fi As StreamReader = New StreamReader(fileName, Encoding.GetEncoding("Shift_JIS"))
 
                     readData = fi.ReadLine
                     If readData = "" Then
@@ -252,6 +257,7 @@ Partial Public Class TabSequence
                 End Using
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Return
             End Try
 
             ' The combined total may reach 64: for example, 60 existing commands plus 4 added
@@ -277,7 +283,7 @@ Partial Public Class TabSequence
             For i = 0 To 63
                 If i < sequenceList.Length Then
                     Dim currentCommand As String = sequenceList(i)
-                    commandList = currentCommand.Split(",")
+                    commandList = (currentCommand & ",").Split(",")
                     If i < 16 Then
                         dgvSequenceList.Rows.Add("0" & Hex(i), "", commandList(0), commandList(1))
                     Else
@@ -339,7 +345,7 @@ Partial Public Class TabSequence
             Dim sequenceStepCount As Integer = 0
 
             Try
-                Using fi As StreamReader = New StreamReader(readFileName, Encoding.GetEncoding("Shift_JIS"))
+                Using fi As StreamReader = New StreamReader(fileName, Encoding.GetEncoding("Shift_JIS"))
 
                     readData = fi.ReadLine
                     If readData = "" Then
@@ -368,6 +374,7 @@ Partial Public Class TabSequence
                 End Using
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Return
             End Try
 
             If sequenceList.Length + additionalSequenceList.Length > 64 Then
@@ -384,6 +391,7 @@ Partial Public Class TabSequence
             ' The block is inserted at the selected row, and the commands from that row onward
             ' move down.
             insertRowIndex = dgvSequenceList.CurrentRow.Index
+            If insertRowIndex >= sequenceList.Length Then Return
             insertColumnIndex = dgvSequenceList.CurrentCell.ColumnIndex
 
             currentCommand = sequenceList(insertRowIndex)
@@ -421,7 +429,7 @@ Partial Public Class TabSequence
             For i = 0 To 63
                 If i < sequenceList.Length Then
                     Dim loadCurrentCommand As String = sequenceList(i)
-                    commandList = loadCurrentCommand.Split(",")
+                    commandList = (loadCurrentCommand & ",").Split(",")
                     If i < 16 Then
                         dgvSequenceList.Rows.Add("0" & Hex(i), "", commandList(0), commandList(1))
                     Else
