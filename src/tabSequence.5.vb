@@ -95,9 +95,9 @@ Partial Public Class TabSequence
                         Exit Sub
                     End If
 
-                    ' Convert.ToByte with base 16 throws on text that is not hex or is above FF.
-                    ' Only values that parse reach the limit check.
-                    Dim pVal As Byte = Convert.ToByte(additionalCommandData(1), 16)
+                    ' Text that is not hex or is above FF is reported as out of range.
+                    ' Other values reach the limit check.
+                    Dim pVal As Integer = parseHexParameter(additionalCommandData(1))
                     Dim pVal2 As Byte = Convert.ToByte(commandParameterArrangeCode(0)(4), 16)
 
                     ' The limit in the label's fifth field is inclusive. With a limit of 0F, 0F
@@ -150,7 +150,7 @@ Partial Public Class TabSequence
                             Exit Sub
                         End If
 
-                        Dim pVal As Byte = Convert.ToByte(additionalCommandData(1), 16)
+                        Dim pVal As Integer = parseHexParameter(additionalCommandData(1))
                         Dim pVal2 As Byte = Convert.ToByte(commandParameterArrangeCode(0)(4), 16)
 
                         If pVal > pVal2 Then
@@ -177,7 +177,7 @@ Partial Public Class TabSequence
                             Exit Sub
                         End If
 
-                        Dim pVal As Byte = Convert.ToByte(additionalCommandData(1), 16)
+                        Dim pVal As Integer = parseHexParameter(additionalCommandData(1))
                         Dim pVal2 As Byte = Convert.ToByte(commandParameterArrangeCode(1)(4), 16)
 
                         If pVal > pVal2 Then
@@ -225,7 +225,7 @@ Partial Public Class TabSequence
                             Exit Sub
                         End If
 
-                        Dim pVal As Byte = Convert.ToByte(additionalCommandData(1), 16)
+                        Dim pVal As Integer = parseHexParameter(additionalCommandData(1))
                         Dim pVal2 As Byte = Convert.ToByte(commandParameterArrangeCode(0)(4), 16)
 
                         If pVal > pVal2 Then
@@ -252,7 +252,7 @@ Partial Public Class TabSequence
                             Exit Sub
                         End If
 
-                        Dim pVal As Byte = Convert.ToByte(additionalCommandData(1), 16)
+                        Dim pVal As Integer = parseHexParameter(additionalCommandData(1))
                         Dim pVal2 As Byte = Convert.ToByte(commandParameterArrangeCode(1)(4), 16)
 
                         If pVal > pVal2 Then
@@ -274,7 +274,7 @@ Partial Public Class TabSequence
                 End If
 
                 'Marge 3rd -> 4th
-                If commandParameterArrangeCode(2)(3) = commandParameterArrangeCode(3)(3) Then
+                If commandGroupParam(3) <> 0 AndAlso commandParameterArrangeCode(2)(3) = commandParameterArrangeCode(3)(3) Then
 
                     additionalCommandCount = additionalCommandCount - 1
                     additionalCommandData(0) = addParameter(2)(0) & " && " & addParameter(3)(0)
@@ -296,7 +296,7 @@ Partial Public Class TabSequence
                             Exit Sub
                         End If
 
-                        Dim pVal As Byte = Convert.ToByte(additionalCommandData(1), 16)
+                        Dim pVal As Integer = parseHexParameter(additionalCommandData(1))
                         Dim pVal2 As Byte = Convert.ToByte(commandParameterArrangeCode(2)(4), 16)
 
                         If pVal > pVal2 Then
@@ -316,6 +316,7 @@ Partial Public Class TabSequence
                     ReDim Preserve commandData(calDataRow - 1)
                     commandData(calDataRow - 1) = "    " & additionalCommandData(0) & "," & additionalCommandData(1) & "," & additionalCommandData(2)
 
+                    If commandGroupParam(3) <> 0 Then
                     If cbxNoParam4.DropDownStyle = ComboBoxStyle.Simple Then
                         additionalCommandData(1) = cbxNoParam4.Text
                         If additionalCommandData(1) = "" Then
@@ -323,7 +324,7 @@ Partial Public Class TabSequence
                             Exit Sub
                         End If
 
-                        Dim pVal As Byte = Convert.ToByte(additionalCommandData(1), 16)
+                        Dim pVal As Integer = parseHexParameter(additionalCommandData(1))
                         Dim pVal2 As Byte = Convert.ToByte(commandParameterArrangeCode(3)(4), 16)
 
                         If pVal > pVal2 Then
@@ -342,6 +343,7 @@ Partial Public Class TabSequence
                     calDataRow = calDataRow + 1
                     ReDim Preserve commandData(calDataRow - 1)
                     commandData(calDataRow - 1) = "    " & additionalCommandData(0) & "," & additionalCommandData(1) & "," & additionalCommandData(2)
+                    End If
                 End If
 
         End Select
@@ -413,5 +415,16 @@ Partial Public Class TabSequence
         dgvSequenceList.Item(2, sequenceList.Length - 1).Selected = True
 
     End Sub
+
+    ''' <summary>
+    ''' Returns the hex text as a value from 0 to 255, or 256 when it is not hex or is above FF.
+    ''' </summary>
+    Private Function parseHexParameter(ByVal text As String) As Integer
+        Try
+            Return Convert.ToByte(text, 16)
+        Catch ex As Exception
+            Return 256
+        End Try
+    End Function
 
 End Class
