@@ -94,11 +94,11 @@ Partial Public Class TabSequence
                             Return
                         End If
                         Dim check As Byte
-                        Dim check_bin As Byte
-                        ' A typed value must be hex. Convert.ToByte throws FormatException for
-                        ' non-hex text and OverflowException above FF. Its upper limit is field 4
-                        ' of the parameter's labelList entry, also read as hex.
-                        check_bin = Convert.ToByte(csvParamValue(1), 16)
+                        Dim check_bin As Integer
+                        ' A typed value must be hex; text that is not hex or is above FF counts as out
+                        ' of range. Its upper limit is field 4 of the parameter's labelList entry,
+                        ' also read as hex.
+                        check_bin = parseHexParameter(csvParamValue(1))
                         check = Convert.ToByte(paraList(0)(4), 16)
                         If (check_bin > check) Then
                             MessageBox.Show("Parameter Range Over.")
@@ -157,8 +157,8 @@ Partial Public Class TabSequence
                                 Return
                             End If
                             Dim check As Byte
-                            Dim check_bin As Byte
-                            check_bin = Convert.ToByte(csvParamValue(1), 16)
+                            Dim check_bin As Integer
+                            check_bin = parseHexParameter(csvParamValue(1))
                             check = Convert.ToByte(paraList(0)(4), 16)
                             If (check_bin > check) Then
                                 MessageBox.Show("Parameter Range Over.")
@@ -186,8 +186,8 @@ Partial Public Class TabSequence
                                 Return
                             End If
                             Dim check As Byte
-                            Dim check_bin As Byte
-                            check_bin = Convert.ToByte(csvParamValue(1), 16)
+                            Dim check_bin As Integer
+                            check_bin = parseHexParameter(csvParamValue(1))
                             check = Convert.ToByte(paraList(1)(4), 16)
                             If (check_bin > check) Then
                                 MessageBox.Show("Parameter Range Over.")
@@ -209,7 +209,7 @@ Partial Public Class TabSequence
                     End If
                 Case Else
                     ' Three or four parameters are handled as two pairs: slots 0–1 first, then
-                    ' slots 2–3. Each pair becomes either one merged line or two separate lines.
+                    ' slots 2–3. Each pair becomes either one merged line or one line per used slot.
                     If paraList(0)(3) = paraList(1)(3) Then
                         parameterCount = parameterCount - 1
                         csvParamValue(0) = paraList_bin(0)(0) + "    " + paraList_bin(1)(0)
@@ -238,8 +238,8 @@ Partial Public Class TabSequence
                                 Return
                             End If
                             Dim check As Byte
-                            Dim check_bin As Byte
-                            check_bin = Convert.ToByte(csvParamValue(1), 16)
+                            Dim check_bin As Integer
+                            check_bin = parseHexParameter(csvParamValue(1))
                             check = Convert.ToByte(paraList(0)(4), 16)
                             If (check_bin > check) Then
                                 MessageBox.Show("Parameter Range Over.")
@@ -266,8 +266,8 @@ Partial Public Class TabSequence
                                 Return
                             End If
                             Dim check As Byte
-                            Dim check_bin As Byte
-                            check_bin = Convert.ToByte(csvParamValue(1), 16)
+                            Dim check_bin As Integer
+                            check_bin = parseHexParameter(csvParamValue(1))
                             check = Convert.ToByte(paraList(1)(4), 16)
                             If (check_bin > check) Then
                                 MessageBox.Show("Parameter Range Over.")
@@ -289,7 +289,7 @@ Partial Public Class TabSequence
                         '-----スペースの挿入↑-----
                     End If
 
-                    If paraList(2)(3) = paraList(3)(3) Then
+                    If seqParameter(3) <> 0 AndAlso paraList(2)(3) = paraList(3)(3) Then
                         parameterCount = parameterCount - 1
                         ' The second pair joins its labels with " && ", while the first pair uses
                         ' spaces.
@@ -319,8 +319,8 @@ Partial Public Class TabSequence
                                 Return
                             End If
                             Dim check As Byte
-                            Dim check_bin As Byte
-                            check_bin = Convert.ToByte(csvParamValue(1), 16)
+                            Dim check_bin As Integer
+                            check_bin = parseHexParameter(csvParamValue(1))
                             check = Convert.ToByte(paraList(2)(4), 16)
                             If (check_bin > check) Then
                                 MessageBox.Show("Parameter Range Over.")
@@ -340,6 +340,7 @@ Partial Public Class TabSequence
                         ReDim Preserve commandArray(CSVparameterCount - 1)
                         commandArray(CSVparameterCount - 1) = "    " + csvParamValue(0) + "," + csvParamValue(1) + "," + csvParamValue(2)
                         '-----スペースの挿入↑-----
+                        If seqParameter(3) <> 0 Then
                         If (cbxNoParam4.DropDownStyle = ComboBoxStyle.Simple) Then
                             csvParamValue(1) = cbxNoParam4.Text
                             If (csvParamValue(1) = "") Then
@@ -347,8 +348,8 @@ Partial Public Class TabSequence
                                 Return
                             End If
                             Dim check As Byte
-                            Dim check_bin As Byte
-                            check_bin = Convert.ToByte(csvParamValue(1), 16)
+                            Dim check_bin As Integer
+                            check_bin = parseHexParameter(csvParamValue(1))
                             check = Convert.ToByte(paraList(3)(4), 16)
                             If (check_bin > check) Then
                                 MessageBox.Show("Parameter Range Over.")
@@ -369,6 +370,7 @@ Partial Public Class TabSequence
                         ReDim Preserve commandArray(CSVparameterCount - 1)
                         commandArray(CSVparameterCount - 1) = "    " + csvParamValue(0) + "," + csvParamValue(1) + "," + csvParamValue(2)
                         '-----スペースの挿入↑-----
+                        End If
                     End If
             End Select
         End If
@@ -394,6 +396,11 @@ Partial Public Class TabSequence
         ' command goes in before it.
         cmdLineIndex = dgvSequenceList.CurrentRow.Index
         cols = dgvSequenceList.CurrentCell.ColumnIndex
+
+        If cmdLineIndex >= sequenceList.Length Then
+            MessageBox.Show("Please select a command line.")
+            Exit Sub
+        End If
 
         Dim z As String()
         z = sequenceList(cmdLineIndex).Split(CChar(","))
@@ -434,7 +441,7 @@ Partial Public Class TabSequence
             If cntSq < sequenceList.Length Then
 
                 Dim z1 As String()
-                z1 = sequenceList(cntSq).Split(CChar(","))
+                z1 = (sequenceList(cntSq) & ",").Split(CChar(","))
                 If cntSq < 16 Then
                     ' Row numbers are two hex digits, so 10 shows as "0A" and 31 as "1F".
                     dgvSequenceList.Rows.Add("0" + Hex(cntSq), "", z1(0), z1(1))
@@ -463,12 +470,17 @@ Partial Public Class TabSequence
 
     Private Sub btnDelSeqCmmand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelSeqCmmand.Click
 
-        Dim rowsPara, deleteCommand As Byte
+        Dim rowsPara As Byte, deleteCommand As Integer
         Dim cmdLineIndex, cols As Integer
-        Dim addLineNum, cntLnIdx As Byte
+        Dim addLineNum As Byte, cntLnIdx As Integer
 
         cmdLineIndex = dgvSequenceList.CurrentRow.Index
         cols = dgvSequenceList.CurrentCell.ColumnIndex
+
+        If cmdLineIndex >= sequenceList.Length Then
+            MessageBox.Show("Please select a command line.")
+            Exit Sub
+        End If
 
         Dim z As String()
         z = sequenceList(cmdLineIndex).Split(CChar(","))
@@ -483,7 +495,7 @@ Partial Public Class TabSequence
             'sequence listのサイズ
             addLineNum = CByte(sequenceList.Length)
             '文字列サイズ追加
-            deleteCommand = CByte(addLineNum - 1 - rowsPara)
+            deleteCommand = addLineNum - 1 - rowsPara
 
             ' Copy forwards so each row is read before it is overwritten. For example, deleting a
             ' 3-line command at row 4 of 13 lines sets deleteCommand to 9, copies 7→4 through
@@ -503,7 +515,7 @@ Partial Public Class TabSequence
             For cntSq As Integer = 0 To 63
                 If cntSq < sequenceList.Length Then
                     Dim z1 As String()
-                    z1 = sequenceList(cntSq).Split(CChar(","))
+                    z1 = (sequenceList(cntSq) & ",").Split(CChar(","))
                     If cntSq < 16 Then
                         dgvSequenceList.Rows.Add("0" + Hex(cntSq), "", z1(0), z1(1))
                     Else
