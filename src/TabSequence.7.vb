@@ -310,9 +310,15 @@ Partial Public Class TabSequence
 
         Dim i As Byte
         For i = 0 To 15
+            If Not Integer.TryParse(coeffList(i).Split(",")(1), System.Globalization.NumberStyles.HexNumber, Nothing, coeffInt) Then
+                MessageBox.Show("The format of " & coeffList(i).Split(",")(0) & " is wrong.")
+                Exit Sub
+            End If
+        Next
+        For i = 0 To 15
             coeffStr = coeffList(i).Split(",")(1)
-            ' An empty box or any non-hex text makes this conversion throw. The text-box checks
-            ' only remove invalid characters, so an empty box can still reach this line.
+            ' An empty box or any non-hex text is caught by the check above, before anything is
+            ' written. The text-box checks only remove invalid characters.
             coeffInt = Convert.ToInt32(coeffStr, 16)
             ' The chip stores each coefficient shifted left by four bits, matching the ">> 4" on
             ' read. Example: "123456" becomes &H1234560 and is sent as the bytes 01 23 45 60, most
@@ -349,7 +355,7 @@ Partial Public Class TabSequence
 
             Dim coeffBuff As New ArrayList
             Dim counter As Integer = 0
-            Dim countLine As Integer = 0
+            Dim newList() As String = Nothing
 
             Dim lineBuff As String
             Dim ex As Exception
@@ -372,11 +378,10 @@ Partial Public Class TabSequence
                     While lineBuff IsNot Nothing
                         If lineBuff <> "" Then
 
-                            ' coeffList is rebuilt in place, one non-blank line at a time. ReDim
-                            ' Preserve keeps it exactly as long as the lines read so far, so a
-                            ' load that stops early leaves a partial list.
-                            ReDim Preserve coeffList(counter)
-                            coeffList(counter) = lineBuff
+                            ' The lines are gathered in newList, one non-blank line at a time,
+                            ' and coeffList is replaced only after the whole file has been read.
+                            ReDim Preserve newList(counter)
+                            newList(counter) = lineBuff
                             counter = counter + 1
                         End If
                         ' More than 18 non-blank lines stops the load. Sixteen coefficients plus
@@ -388,14 +393,19 @@ Partial Public Class TabSequence
 
                         coeffBuff.Add(lineBuff)
                         lineBuff = StreamReader1.ReadLine
-                        countLine = countLine + 1
                     End While
                 End Using
             Catch ex
-                ' After the message the method still carries on and fills the boxes from whatever
-                ' coeffList holds at this point.
+                ' After the message the load stops and coeffList keeps its previous entries.
                 MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
+
+            If counter < 16 Then
+                MessageBox.Show("The format of " & filename & " is wrong.")
+                Exit Sub
+            End If
+            coeffList = newList
 
             'グローバル変数に係数リストを格納
             GlobalCoefficientList = coeffList
@@ -404,7 +414,7 @@ Partial Public Class TabSequence
             tbxPhySensOffsOffset.Text = coeffList(0).Split(",")(1)
             ' Entries 0 to 15 must exist and each must have a second comma field, or these lines
             ' throw. GlobalCoefficientList, set above, refers to the same array as coeffList, so
-            ' later storeCoefficientList calls change it too until the next load ReDims coeffList.
+            ' later storeCoefficientList calls change it too until the next load replaces coeffList.
             tbxPhySensOffs1stOrder.Text = coeffList(1).Split(",")(1)
             tbxPhySensOffs2ndOrder.Text = coeffList(2).Split(",")(1)
 
@@ -427,8 +437,8 @@ Partial Public Class TabSequence
 
 
             'グローバル変数に係数リストを格納
-            If countLine > 16 Then
-                ' countLine also counts blank lines, while coeffList holds only non-blank ones.
+            If counter > 17 Then
+                ' counter counts only non-blank lines, the same ones coeffList holds.
                 ' Entries 16 and 17 are taken as the two bit-shift values.
                 Dim shiftList(1) As String
 
@@ -503,7 +513,7 @@ Partial Public Class TabSequence
 
         If numOfChar > 0 Then
             textbox.Text = newString
-            textbox.SelectionStart = SelectionStart - numOfChar
+            textbox.SelectionStart = Math.Max(0, SelectionStart - numOfChar)
         End If
 
     End Sub
