@@ -174,7 +174,7 @@ Partial Public Class TabEval
         End If
 
 
-        MEASURE3(16, 0, data, pointMes, GTA_judge)
+        If MEASURE3(16, 0, data, pointMes, GTA_judge) <> 0 Then Exit Sub
 
         ' value picks the file in saveSampleDir, so it must be a port index from 0 to 3.
         dataSave2(testNo, testName & "_Eval", temperature, force, 0, pointMes(0), GTA_judge(0), value)

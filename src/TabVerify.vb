@@ -134,12 +134,14 @@ Public Class TabVerify
         End If
 
         '測定
-        MEASURE3(16, 0, MeasurMatrix, averageLog, recordLog)
+        If MEASURE3(16, 0, MeasurMatrix, averageLog, recordLog) <> 0 Then
+            btnMeasure.Enabled = True
+            Exit Sub
+        End If
 
         '測定結果の保存
         dataSave(recordNo, recordName & "_Verify", recordTemp, recordForce, 0, averageLog(0), recordLog(0))
-        ' One line per chip index 0 to 5. If MEASURE3 fails, averageLog stays 0 and the recordLog
-        ' entries stay Nothing, which concatenate as empty text, and the lines are still written.
+        ' One line per chip index 0 to 5. If MEASURE3 fails, nothing is written for this record.
         dataSave(recordNo, recordName & "_Verify", recordTemp, recordForce, 1, averageLog(1), recordLog(1))
         dataSave(recordNo, recordName & "_Verify", recordTemp, recordForce, 2, averageLog(2), recordLog(2))
         dataSave(recordNo, recordName & "_Verify", recordTemp, recordForce, 3, averageLog(3), recordLog(3))
