@@ -103,7 +103,7 @@ Partial Public Class TabNVMWrite
     ''' Runs on LostFocus, so the address is checked when the user leaves a box. Tag must hold the
     ''' device number as a value convertible to Byte.
     ''' </summary>
-    Private Sub tbI2CAddress_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbI2CAddress_Fx.LostFocus, tbI2CAddress_Fy.LostFocus, tbI2CAddress_Fz.LostFocus, tbI2CAddress_Mx.LostFocus, tbI2CAddress_My.LostFocus, tbI2CAddress_Mz.LostFocus
+    Private Sub tbI2CAddress_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbI2CAddress_Fx.LostFocus, tbI2CAddress_Fy.LostFocus, tbI2CAddress_Fz.LostFocus, tbI2CAddress_Mx.LostFocus, tbI2CAddress_My.LostFocus, tbI2CAddress_Mz.LostFocus
 
         Dim devNo As Byte = sender.Tag
         CheckI2CAddressInput(devNo)
