@@ -235,7 +235,7 @@ Partial Public Class TabSequence
     ''' Entering a Title cell sends F4 so that its drop-down opens at once instead of needing a
     ''' second click. SendKeys goes to whichever control has focus.
     ''' </summary>
-    Private Sub dgvMrfWatchList_CellEndter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMrfWatchList.CellEnter
+    Private Sub dgvMrfWatchList_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMrfWatchList.CellEnter
         Dim dgv As DataGridView
         dgv = CType(sender, DataGridView)
 
