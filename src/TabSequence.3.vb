@@ -247,7 +247,6 @@ Partial Public Class TabSequence
         Title.DisplayMember = "Display"
         '-----------------------------------------------------------------------
         '--------------------------------------get coeff list-----------------
-        lineCounter = 0
         coeffList = {""}
         Dim coeffCounter As Integer = 0
         '------------------------Get userdata directory-------------------------------------
@@ -276,7 +275,6 @@ Partial Public Class TabSequence
                     End If
                     strFileList.Add(strFileline)
                     strFileline = sr.ReadLine()
-                    lineCounter += 1
                 End While
             End Using
         Catch ex As Exception
