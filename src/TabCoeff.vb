@@ -68,12 +68,12 @@ Public Class TabCoeff
         row_max = dgv_temp.RowCount
         Dim target_row As Integer
         Dim row As Integer
+        ReDim Preserve temp_data(row_max - 1)
         For row = 0 To row_max - 1
 
             Dim temp1 As String = dgv_temp.Item(0, row).FormattedValue.ToString()
             Dim temp2 As String = dgv_temp.Item(1, row).FormattedValue.ToString()
             ' Every row is sized to two cells (temperature, AD value) before it is filled.
-            ReDim Preserve temp_data(row_max - 1)
             ReDim Preserve temp_data(row)(1)
 
             If temp1 <> Nothing And temp2 <> Nothing Then
