@@ -95,6 +95,7 @@ Public Class Gpib
             ' The link counts as established only after the device clear succeeds.
             Li.ibclr(gpibDeviceNo)
             CheckStatus()
+            If ErrorFlag = True Then gpibDeviceNo = 0
             If ErrorFlag = True Then Exit Sub
 
             linkEnableFlag = True
@@ -106,10 +107,10 @@ Public Class Gpib
         Open()
         If ErrorFlag = True Then Exit Sub
         Tx("*IDN?")
-        ' The reply must hold at least two comma-separated fields. Maker and model are compared
-        ' exactly, with no trimming or case folding.
+        ' A reply with fewer than two comma-separated fields is a mismatch. Maker and model are
+        ' compared exactly, with no trimming or case folding.
         Dim recieveStr() As String = Split(Rx(), ",")
-        If recieveStr(0) = makerName And recieveStr(1) = deviceName Then
+        If UBound(recieveStr) > 0 AndAlso recieveStr(0) = makerName AndAlso recieveStr(1) = deviceName Then
             ' Reset, then clear status, so later error checks start from the instrument's default
             ' state.
             Tx("*RST")
@@ -226,9 +227,10 @@ Public Class Gpib
         analysisStatus(Li.ibsta)
         Dim timeCount As Double
 
-        ' Bit 15 only sets ErrorContents from iberr and logs it; it does not set ErrorFlag. Bit 9
-        ' is checked only when bit 15 is clear, and it sets ErrorFlag and shows a dialog.
+        ' Bit 15 sets ErrorFlag and ErrorContents from iberr and logs it. Bit 9 is checked only
+        ' when bit 15 is clear, and it sets ErrorFlag and shows a dialog.
         If statusContent(15) <> "" Then
+            ErrorFlag = True
             analysisError(Li.iberr)
 
             Dim errPremiseStr As String
@@ -248,10 +250,10 @@ Public Class Gpib
         End If
     End Sub
     Private Sub analysisStatus(ByVal statusDecimal As Integer)
-        ' The binary text is most significant bit first with no leading zeros, so i = 1 reads bit
-        ' 0. For example, 8448 gives "10000100000000", with bits 8 and 13 set. Bits above the
-        ' highest set bit are not visited and keep their earlier text.
-        Dim statusStr As String = Convert.ToString(statusDecimal, 2)
+        ' The binary text is most significant bit first, padded to 16 digits, so i = 1 reads bit
+        ' 0 and every bit is visited. For example, 8448 gives "0010000100000000", with bits 8 and
+        ' 13 set.
+        Dim statusStr As String = Convert.ToString(statusDecimal, 2).PadLeft(16, "0"c)
         Dim stringLength As Integer = Len(statusStr)
         For i = 1 To stringLength
             Dim status2 As Integer = CInt(Mid(statusStr, stringLength - (i - 1), 1))

@@ -388,7 +388,8 @@ Partial Public Class TabEval
             ' Any stabilityTemperature result other than 1 ends the run after this step, because j
             ' jumps to cycleCounter.
             If k = 1 Then
-                For i = 0 To CInt(inputCount(j)) - 1
+                ' An empty step between filled ones has no count and is run zero times.
+                For i = 0 To Val(inputCount(j)) - 1
                     For np = 0 To 3
 
                         execInfoNo.Text = (j + 1).ToString
@@ -427,7 +428,7 @@ Partial Public Class TabEval
                                 dataRecv = MainForm.Commander.TestCommander(&HB0, dataSend)
                                 If dataRecv(0) <> 0 Then
                                     MessageBox.Show("Bootload Error")
-                                    Exit Sub
+                                    GoTo runEnd
                                 End If
                             End If
 
@@ -438,7 +439,7 @@ Partial Public Class TabEval
 
                             If emergencyStopFlag = True Then
                                 MessageBox.Show("AFE Access Error:sampleNo." & np)
-                                Return
+                                GoTo runEnd
                             End If
 
                         End If
@@ -455,10 +456,10 @@ Partial Public Class TabEval
                         temp = ((timeGetTime - mid) / 1000)
                     Loop While CDbl(inputInterval(j)) > temp
 
-                    ' Stop ends only this step's repetitions. The flag stays set until the run
-                    ' ends, so each later step still runs one repetition before it is cut short.
+                    ' Stop ends this step's repetitions and every later step.
                     If StopBtnPushFlag Then
                         i = CInt(inputCount(j))
+                        j = cycleCounter
                     End If
 
                 Next i
@@ -468,7 +469,9 @@ Partial Public Class TabEval
 
         Next j
 
-        ' In remote mode the chamber is set back to 25 degrees when the loop ends.
+        ' In remote mode the chamber is set back to 25 degrees when the loop ends, also after a
+        ' bootload or AFE access error.
+runEnd:
         If RemoteControl Then
             Chamber.TargetTemperature = 25.0
         End If
@@ -520,14 +523,18 @@ Partial Public Class TabEval
 
         nowDate = Now()
 
-        ' cycleCounter is not reset here, so if no step qualifies it keeps its earlier value.
+        ' cycleCounter is not reset here, so if no step qualifies it keeps its earlier value; in
+        ' remote mode an empty first temperature sets it to -1.
         For i = 0 To 16
             ' In remote mode, the last step with a temperature sets cycleCounter. If either
             ' interval or count is empty, both are replaced, so interval 10 with no count takes
             ' the defaults for both.
             If RemoteControl Then
                 If inputTemp(0) = "" Then
+                    ' No step is run: the caller's loop to cycleCounter is left empty.
                     MsgBox("No Setting Temperature Value")
+                    cycleCounter = -1
+                    Exit Sub
                 Else
                     If inputTemp(i) <> "" Then
                         cycleCounter = i

@@ -26,7 +26,7 @@ Public Class TabEvalTests
     ''' <summary>Steps as (temperature, interval s, count); lot L, number 1; short stability times.</summary>
     Private Shared Sub FillTable(ev As TabEval, remote As Boolean, ParamArray steps As String()())
         ev.CntRemote.Checked = remote
-        Dim boxes = {ev.TempTgt1, ev.interval1, ev.point1, ev.TempTgt2, ev.interval2, ev.point2}
+        Dim boxes = {ev.TempTgt1, ev.interval1, ev.point1, ev.TempTgt2, ev.interval2, ev.point2, ev.TempTgt3, ev.interval3, ev.point3}
         For i = 0 To steps.Length - 1
             For k = 0 To 2
                 boxes(3 * i + k).Text = steps(i)(k)
@@ -162,6 +162,96 @@ Public Class TabEvalTests
         Finally
             If f IsNot Nothing Then Boards.CloseMainForm(f)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartWithoutRemoteSkipsAnEmptyStepBetweenFilledOnes()
+        Dim f As MainForm = Nothing
+        Try
+            Dim ev = OpenEval(f)
+            FillTable(ev, False, {"", "0", "1"}, {"", "", ""}, {"", "0", "1"})
+            Assert.Empty(RunEval(f, ev))
+            Assert.Equal({"0", "2"}, Rows(ResultLines()).Select(Function(x) x(0)).Distinct().ToArray())
+        Finally
+            If f IsNot Nothing Then Boards.CloseMainForm(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StopDuringAMeasurementEndsTheRunWithoutTheLaterSteps()
+        Dim f As MainForm = Nothing
+        Try
+            Dim ev = OpenEval(f)
+            FillTable(ev, False, {"", "0", "1"}, {"", "0", "1"})
+            Assert.Empty(RunEval(f, ev, Sub() If ev.TempCycleMeasureStop.Enabled Then ev.TempCycleMeasureStop.PerformClick()))
+            Assert.Equal({"0"}, Rows(ResultLines()).Select(Function(x) x(0)).Distinct().ToArray())
+            Assert.True(ev.TempCycleMeasureStart.Enabled)
+        Finally
+            If f IsNot Nothing Then Boards.CloseMainForm(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RemoteStartWithoutAFirstTemperatureWarnsOnceAndRunsNothing()
+        Dim f As MainForm = Nothing
+        Try
+            Dim ev = OpenEval(f)
+            FillTable(ev, True, {"", "0", "1"}, {"30", "0", "1"})
+            Dim boxes = RunEval(f, ev)
+            Assert.Equal({"No Setting Temperature Value"}, boxes.Select(Function(b) Ui.MessageText(b)).ToArray())
+            Assert.True(ev.TempCycleMeasureStart.Enabled)
+        Finally
+            If f IsNot Nothing Then Boards.CloseMainForm(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BootloadErrorEndsTheRunAndStartCanBeClickedAgain()
+        Dim f As MainForm = Nothing
+        Dim mz As Byte
+        Try
+            Dim ev = OpenEval(f)
+            FillTable(ev, False, {"", "0", "1"})
+            ' Mz is left active, its slot names Fx and its box holds an address the port check
+            ' does not send, so no Idle reaches it and the board refuses to bootload.
+            mz = f.Commander.GetTargetMultiSlaveAddress(5)
+            Ui.Run(Sub()
+                       f.Commander.TargetSlaveAddress = mz
+                       f.Commander.Active(0)
+                       f.Commander.SetTargetMultiSlaveAddress(5, f.Commander.GetTargetMultiSlaveAddress(0))
+                   End Sub)
+            f.tbxSlaveAddr_Mz.Text = "80"
+            Dim boxes = RunEval(f, ev)
+            Assert.Equal({"Bootload Error"}, boxes.Select(Function(b) Ui.MessageText(b)).ToArray())
+            Assert.True(ev.TempCycleMeasureStart.Enabled)
+            Assert.False(ev.TempCycleMeasureStop.Enabled)
+        Finally
+            If f IsNot Nothing Then
+                f.tbxSlaveAddr_Mz.Text = mz.ToString("X")
+                Ui.Run(Sub()
+                           f.Commander.SetTargetMultiSlaveAddress(5, mz)
+                           f.Commander.TargetSlaveAddress = mz
+                           f.Commander.Idle()
+                       End Sub)
+                Boards.CloseMainForm(f)
+            End If
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MeterOpenFailsOnAMissingBoardOrTheChambersAddressAndThenOpensOnItsOwn()
+        ' Board 1 does not exist: the failed device creation fails Open before the identity query.
+        Dim meter As New Agilent34401A With {.BoardNumber = 1, .Address = 4}
+        Assert.Empty(Ui.Run(Sub() meter.Open()))
+        Assert.True(meter.ErrorFlag)
+        ' The chamber at 1 answers *IDN? with a line that has no comma.
+        meter.BoardNumber = 0
+        meter.Address = 1
+        Assert.Single(Ui.Run(Sub() meter.Open()))
+        Assert.True(meter.ErrorFlag)
+        meter.Address = 4
+        Assert.Empty(Ui.Run(Sub() meter.Open()))
+        Assert.False(meter.ErrorFlag)
     End Sub
 
     <Fact>
