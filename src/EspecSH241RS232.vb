@@ -94,9 +94,11 @@ Public Class EspecSH241RS232
     Public Overloads Sub Open() Implements IEspecSH241RS232.Open
 
         ' Set on every Open, before MyBase.Open. The reply loops below stop on the last byte of
-        ' this delimiter.
+        ' this delimiter. They read the port themselves, so Serial's receive handler must not
+        ' take the bytes first.
         Me.Baudrate = "9600"
         Me.Delimiter = vbNewLine
+        RemoveHandler SerialPort.DataReceived, AddressOf receiveHandler
         MyBase.Open()
 
     End Sub
@@ -281,7 +283,7 @@ Public Class EspecSH241RS232
         strData = System.Text.Encoding.ASCII.GetString(rx_data)
 
         '送信と受信結果が一致していることのチェック
-        Call CheckError(strData, ctlCommand)
+        Call CheckError(strData, strCommandTail)
 
     End Sub
 
@@ -313,7 +315,7 @@ Public Class EspecSH241RS232
         rx_dataTail = tx_data(txcommandLength - 1)
 
         '受信データがある場合の結合を行なう
-        rx_data = Me.Rx(15)
+        ReDim rx_data(15)
         Do
             tempBuffer = Me.Rx(1)
             rx_data(index) = tempBuffer(0)
