@@ -536,6 +536,7 @@ Public Class TabLogger
                 ' Interval gate. Example: with intervalTime 200, a last sample at 1000 ms and now
                 ' 1150 ms, nothing is stored on this tick.
                 If (tmptime - lastMeasureTime) < intervalTime Then
+                    execTimerLogger_Tick = False
                     Exit Sub
                 End If
                 lastMeasureTime = tmptime
@@ -1610,6 +1611,8 @@ Public Class TabLogger
         '-----Create a Save File Dialog object-----'
         Dim dialog As New SaveFileDialog
         Dim fileCount As Integer
+        ' Before the first logging run there is nothing to save.
+        If loggerTime Is Nothing Then Exit Sub
         '-----Set default file name-----'
         dialog.FileName = "newfile.txt"
         '-----Set initial directory-----'
