@@ -422,7 +422,7 @@ Partial Public Class TabNVMWrite
 
             For i = 0 To 3
                 For j = 0 To 2
-                    TCoef(i) = (content_c(i + 1) * 256 + content_c(i + 1)) * 256 + content_c(i + 2)
+                    TCoef(i) = (content_c(i * 3) * 256 + content_c(i * 3 + 1)) * 256 + content_c(i * 3 + 2)
                 Next
             Next
             TCoef_kekka = TCoef_kekka & TCoef(0) & "," & TCoef(1) & "," & TCoef(2) & "," & TCoef(3) & vbNewLine

@@ -18,10 +18,11 @@ Partial Public Class TabNVMWrite
             strReadFullText = sr.ReadToEnd()
             sr.Close()
             ' Rows are split on CRLF only. The column count comes from row 0, and every later row
-            ' must have at least that many fields; this includes an empty last row left by a
-            ' trailing line break.
+            ' must have at least that many fields. An empty last row left by a trailing line break
+            ' is dropped.
             Rows = Split(strReadFullText, vbCrLf)
             nRow = UBound(Rows)
+            If Rows(nRow) = "" Then nRow = nRow - 1
             StrFileName = Split(Rows(0), ",")
             nCol = UBound(StrFileName)
 

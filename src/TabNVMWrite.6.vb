@@ -564,7 +564,7 @@ Partial Public Class TabNVMWrite
         MainForm.Commander.Idle()
         If Not MainForm.Commander.CommandError = 0 Then
             NVMProgramMainRoutine = 0
-            Exit Function
+            GoTo supplyOff
 
         End If
         Threading.Thread.Sleep(10)
@@ -572,14 +572,14 @@ Partial Public Class TabNVMWrite
         MainForm.Commander.SetNVMMode()
         If Not MainForm.Commander.CommandError = 0 Then
             NVMProgramMainRoutine = 0
-            Exit Function
+            GoTo supplyOff
 
         End If
 
         MainForm.Commander.Set_NVM_Program()
         If Not MainForm.Commander.CommandError = 0 Then
             NVMProgramMainRoutine = 0
-            Exit Function
+            GoTo supplyOff
 
         End If
 
@@ -587,7 +587,7 @@ Partial Public Class TabNVMWrite
 
         If Not MainForm.Commander.CommandError = 0 Then
             NVMProgramMainRoutine = 0
-            Exit Function
+            GoTo supplyOff
 
         End If
 
@@ -605,7 +605,7 @@ Partial Public Class TabNVMWrite
 
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
 
@@ -617,7 +617,7 @@ Partial Public Class TabNVMWrite
 
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
 
@@ -660,7 +660,7 @@ Partial Public Class TabNVMWrite
                 MainForm.Commander.WriteNVM(a_adr, a_data)
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
 
@@ -673,7 +673,7 @@ Partial Public Class TabNVMWrite
                     MainForm.Commander.WriteNVM(a_adr, a_data)
                     If Not MainForm.Commander.CommandError = 0 Then
                         NVMProgramMainRoutine = 0
-                        Exit Function
+                        GoTo supplyOff
 
                     End If
 
@@ -695,7 +695,7 @@ Partial Public Class TabNVMWrite
 
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
 
@@ -707,7 +707,7 @@ Partial Public Class TabNVMWrite
 
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
 
@@ -738,7 +738,7 @@ Partial Public Class TabNVMWrite
 
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
                 System.Threading.Thread.Sleep(40)
@@ -753,7 +753,7 @@ Partial Public Class TabNVMWrite
 
                     If Not MainForm.Commander.CommandError = 0 Then
                         NVMProgramMainRoutine = 0
-                        Exit Function
+                        GoTo supplyOff
 
                     End If
 
@@ -773,7 +773,7 @@ Partial Public Class TabNVMWrite
                 MainForm.Commander.SelectNVMArea(0)
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
                 cnt = 1
@@ -784,7 +784,7 @@ Partial Public Class TabNVMWrite
 
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
 
@@ -814,7 +814,7 @@ Partial Public Class TabNVMWrite
                     MainForm.Commander.WriteNVM(a_adr, a_data)
                     If Not MainForm.Commander.CommandError = 0 Then
                         NVMProgramMainRoutine = 0
-                        Exit Function
+                        GoTo supplyOff
 
                     End If
 
@@ -834,7 +834,7 @@ Partial Public Class TabNVMWrite
                 MainForm.Commander.SelectNVMArea(0)
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
                 cnt = 1
@@ -842,7 +842,7 @@ Partial Public Class TabNVMWrite
                 MainForm.Commander.SelectNVMArea(1)
                 If Not MainForm.Commander.CommandError = 0 Then
                     NVMProgramMainRoutine = 0
-                    Exit Function
+                    GoTo supplyOff
 
                 End If
                 cnt = 1
@@ -871,7 +871,7 @@ Partial Public Class TabNVMWrite
 
                     If Not MainForm.Commander.CommandError = 0 Then
                         NVMProgramMainRoutine = 0
-                        Exit Function
+                        GoTo supplyOff
 
                     End If
                     System.Threading.Thread.Sleep(40)
@@ -971,6 +971,14 @@ Partial Public Class TabNVMWrite
         End If
 
         NVMProgramMainRoutine = 1
+        Exit Function
+
+supplyOff:
+        ' A command that fails while the programming supply is on still switches it back, REG58
+        ' off and REG33 on, and the result stays 0.
+        MainForm.reg58_OFF()
+        MainForm.Utilities.WaitTime(10)
+        MainForm.reg33_ON()
 
     End Function
 

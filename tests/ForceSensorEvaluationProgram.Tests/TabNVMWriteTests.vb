@@ -144,6 +144,26 @@ Public Class TabNVMWriteTests
     End Sub
 
     <Fact>
+    Public Sub TCoefGetAssemblesEachCoefficientFromItsOwnThreeNvmBytes()
+        Dim f = Boards.OpenMainForm(Boards.NewBoard())
+        Try
+            f.tbcMain.SelectedTab = f.tbcMain.TabPages.Cast(Of TabPage)().First(Function(p) p.Text = "NVM Write")
+            ' Area 2 holds four coefficients from address 6, three bytes each, most significant first.
+            Ui.Run(Sub()
+                       f.Commander.TargetSlaveAddress = f.Commander.GetTargetMultiSlaveAddress(0)
+                       f.Commander.SelectNVMArea(2)
+                       For a As Byte = 0 To 11
+                           f.Commander.WriteNVM(CByte(6 + a), CByte(a + 1))
+                       Next
+                   End Sub)
+            CheckArea(f)
+            Assert.StartsWith("66051,263430,460809,658188" & vbNewLine, Click(f.nvmWrite.btnGetTCoef).Single())
+        Finally
+            Boards.CloseMainForm(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub IniWriteProgramsHeaderAndTrimsIntoAllFourBanksOfEveryChip()
         Dim f = Open()
         Try
@@ -213,6 +233,12 @@ Public Class TabNVMWriteTests
             Assert.Equal("s.seq", t.tbSequenceFileName_FyMyMz.Text)
             Click(t.btnSelectCoefficientFile_Mx, files(1))
             Assert.Equal("c.cff", t.tbCoefficientFileName_Mx.Text)
+            ' A user setting file saved with a final line break, as editors do
+            Dim us = Path.Combine(Directory.GetCurrentDirectory(), "u.txt")
+            File.WriteAllText(us, "Temp,Phys" & vbCrLf & String.Concat(Enumerable.Repeat("3,5" & vbCrLf, 4)))
+            t.cb_loadFile.Checked = True
+            Click(t.btnSelectUserSettingFile, us)
+            Assert.Equal("u.txt", t.tbUserSettingFileName.Text)
             Assert.True(t.lbbitshift.Visible)
             t.cbxUnityNvmBank.Text = "BANK2"
             Assert.True({t.cbUserSettingBank_Fx, t.cbSequenceBank_Mz, t.cbCoefficientBank_My, t.cbChecksumBank_Fy}.All(Function(c) c.Text = "BANK2"))
