@@ -1493,7 +1493,8 @@ Partial Public Class Form_Ethernet
         Dim udp As System.Net.Sockets.UdpClient =
             CType(ar.AsyncState, System.Net.Sockets.UdpClient)
         ' This converts each datagram into space-separated hex text in responseMessage and re-arms
-        ' itself. After a socket error or disposal it returns without re-arming, so no further
+        ' itself. A reset reported for an earlier send (the board's port unreachable) re-arms it
+        ' too. After another socket error or disposal it returns without re-arming, so no further
         ' replies are received on this client.
         Dim remoteEP As System.Net.IPEndPoint = Nothing
         Dim data() As Byte
@@ -1504,6 +1505,7 @@ Partial Public Class Form_Ethernet
 
         Catch ex As System.Net.Sockets.SocketException
             Console.WriteLine("受信エラー({0}/{1})", ex.Message, ex.ErrorCode)
+            If ex.SocketErrorCode = System.Net.Sockets.SocketError.ConnectionReset Then udp.BeginReceive(AddressOf ReceiveCallback, udp)
             Return
 
         Catch ex As System.ObjectDisposedException

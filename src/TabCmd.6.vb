@@ -191,12 +191,13 @@ Partial Public Class TabCmd
         strText = sr.ReadToEnd
         ' The first line is a header whose field count sets the column count. Every later line
         ' needs at least that many comma fields, column 0 being the target temperature and column
-        ' 1 the hold time in seconds. A trailing line break adds an empty last line, which fails
-        ' here.
+        ' 1 the hold time in seconds. The empty last line left by a trailing line break is
+        ' dropped.
         TimeTable = Split(strText, vbCrLf)
         Dim iTimeRows As Integer
         Dim iTimeColumns As Integer
         iTimeRows = UBound(TimeTable)
+        If TimeTable(iTimeRows) = "" Then iTimeRows = iTimeRows - 1
         sequenceVal = Split(TimeTable(0), ",")
         iTimeColumns = UBound(sequenceVal)
         Dim TimeData(iTimeRows, iTimeColumns) As String
@@ -609,12 +610,12 @@ Partial Public Class TabCmd
             Dim byte_buffer() As Byte
             byte_buffer = MainForm.Commander.DataReceiver()
 
-            ' A first byte of FFh leaves the handler at once. Continuous mode is then not stopped,
-            ' nothing is saved and the button stays disabled.
+            ' A first byte of FFh ends the receive loop, so continuous mode is stopped and the
+            ' records so far can be saved.
             If byte_buffer(0) = &HFF Then
 
                 tbxTest.Text = CStr(ireadLog) + "," + CStr(IntegratedTimeMsBuf(ireadLog))
-                Exit Sub
+                Exit Do
             End If
 
             ' Byte 1 of a receive block gives the payload length in bytes. Each record is 6 bytes
